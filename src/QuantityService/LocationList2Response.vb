@@ -1,0 +1,33 @@
+Imports System.ComponentModel
+
+Namespace QuantityService
+
+  ''' <remarks/>
+  <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1586.0"), _
+   System.SerializableAttribute(), _
+   System.Diagnostics.DebuggerStepThroughAttribute(), _
+   System.ComponentModel.DesignerCategoryAttribute("code"), _
+   System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.altalin.com/Schemas/tcmXML_1.0")> _
+  Partial Public Class LocationList2Response
+
+    Inherits System.Object
+
+    ''' <summary>
+    ''' Same element layout as LocationListResponse, kept as its own type so this reply has a
+    ''' distinct XML type name. Nothing when absent.
+    ''' </summary>
+    Private locationsField() As Location
+
+    ''' <remarks/>
+    Public Property Locations() As Location()
+      Get
+        Return Me.locationsField
+      End Get
+      Set(value As Location())
+        Me.locationsField = value
+      End Set
+    End Property
+  End Class
+
+
+End Namespace
