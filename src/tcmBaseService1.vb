@@ -274,6 +274,7 @@ Friend Class tcmBaseService1
         End If
 
         ' Any value of zero or below becomes -1, the infinite timeout of SoapHttpClientProtocol.
+        vTimeout = prReceiveTimeout
         If vTimeout <= 0 Then
             voService.Timeout = -1
         Else

@@ -51,14 +51,15 @@ Public Class tcmLocationList
         ' Starts at -1 and is incremented before use, so the first item lands at 0. For example, 3
         ' locations give ReDim (2), filled at 0, 1 and 2. An empty list gives a zero-length array.
         Dim liIndex As Integer = -1
-        ReDim loadToType(prcLocations.Count - 1)
+        Dim loRet(prcLocations.Count - 1) As Location
         Dim oType As Location
 
         For Each poLocation As tcmLocation In prcLocations
             liIndex = liIndex + 1
             oType = poLocation.loadToType
-            loadToType(liIndex) = oType
+            loRet(liIndex) = oType
             oType = Nothing
         Next
+        Return loRet
     End Function
 End Class

@@ -102,7 +102,9 @@ Public Class tcmSession1
 
         Dim config As WebServicesSection = WebServicesSection.Current
 
-        GetType(System.Configuration.ConfigurationElementCollection).GetField("bReadOnly", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).SetValue(config.SoapExtensionTypes, False)
+        ' Only .NET Framework has this field; Mono's collection is writable without it.
+        Dim loReadOnlyField As System.Reflection.FieldInfo = GetType(System.Configuration.ConfigurationElementCollection).GetField("bReadOnly", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
+        If loReadOnlyField IsNot Nothing Then loReadOnlyField.SetValue(config.SoapExtensionTypes, False)
 
         ' add type explicitly
         config.SoapExtensionTypes.Add(New SoapExtensionTypeElement(type, priority, group))

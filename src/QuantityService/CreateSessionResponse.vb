@@ -1,0 +1,28 @@
+Imports System.ComponentModel
+
+Namespace QuantityService
+
+  ''' <remarks/>
+  <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1586.0"), _
+   System.SerializableAttribute(), _
+   System.Diagnostics.DebuggerStepThroughAttribute(), _
+   System.ComponentModel.DesignerCategoryAttribute("code"), _
+   System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.altalin.com/Schemas/tcmXML_1.0")> _
+  Partial Public Class CreateSessionResponse
+    Inherits System.Object
+
+    Private sessionIDField As String
+
+    ''' <remarks/>
+    <System.Xml.Serialization.XmlAttributeAttribute()> _
+    Public Property SessionID() As String
+      Get
+        Return Me.sessionIDField
+      End Get
+      Set(value As String)
+        Me.sessionIDField = value
+      End Set
+    End Property
+  End Class
+
+End Namespace

@@ -1,0 +1,24 @@
+Imports System.ComponentModel
+
+Namespace QuantityService
+
+  ''' <remarks/>
+  <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1586.0"), _
+   System.SerializableAttribute(), _
+   System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.altalin.com/Schemas/tcmXML_1.0")> _
+  Public Enum ParentTypeEnum
+
+    ''' <remarks/>
+    BUILDINGELEMENT
+
+    ''' <remarks/>
+    COMPONENT
+
+    ''' <remarks/>
+    PROJECT
+
+    ''' <remarks/>
+    PROJECTCALCULATION
+  End Enum
+
+End Namespace

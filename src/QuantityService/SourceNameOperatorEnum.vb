@@ -1,0 +1,18 @@
+Imports System.ComponentModel
+
+Namespace QuantityService
+
+  ''' <remarks/>
+  <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1586.0"), _
+   System.SerializableAttribute(), _
+   System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.altalin.com/Schemas/tcmXML_1.0")> _
+  Public Enum SourceNameOperatorEnum
+
+    ''' <remarks/>
+    MATCH
+
+    ''' <remarks/>
+    STARTSWITH
+  End Enum
+
+End Namespace
