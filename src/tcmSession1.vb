@@ -102,7 +102,8 @@ Public Class tcmSession1
 
         Dim config As WebServicesSection = WebServicesSection.Current
 
-        ' Only .NET Framework has this field; Mono's collection is writable without it.
+        ' Only .NET Framework has this field; Mono's collection is writable as long as it is not
+        ' set read-only again below.
         Dim loReadOnlyField As System.Reflection.FieldInfo = GetType(System.Configuration.ConfigurationElementCollection).GetField("bReadOnly", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic)
         If loReadOnlyField IsNot Nothing Then loReadOnlyField.SetValue(config.SoapExtensionTypes, False)
 
@@ -110,7 +111,7 @@ Public Class tcmSession1
         config.SoapExtensionTypes.Add(New SoapExtensionTypeElement(type, priority, group))
 
         GetType(System.Configuration.ConfigurationElement).GetMethod("ResetModified", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(config.SoapExtensionTypes, Nothing)
-        GetType(System.Configuration.ConfigurationElement).GetMethod("SetReadOnly", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(config.SoapExtensionTypes, Nothing)
+        If loReadOnlyField IsNot Nothing Then GetType(System.Configuration.ConfigurationElement).GetMethod("SetReadOnly", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(config.SoapExtensionTypes, Nothing)
     End Sub
 
 
