@@ -6,12 +6,8 @@ Partial Public Class Server
         Return Store(voCalculation, "Quantities").Elements(Ns + "Q").ToList()
     End Function
 
-    Private Function QtyTemplates(ByVal voCalculation As XElement) As IEnumerable(Of XElement)
-        Return Store(voCalculation, "AssemblyTemplates").Elements(Ns + "AssemblyTemplate")
-    End Function
-
     Private Function QtyTemplate(ByVal voCalculation As XElement, ByVal vID As String) As XElement
-        Return QtyTemplates(voCalculation).FirstOrDefault(Function(t) CStr(t.Attribute("ID")) = vID)
+        Return FindTemplates(voCalculation).FirstOrDefault(Function(t) CStr(t.Attribute("ID")) = vID)
     End Function
 
     ''' <summary>The project's location with this code (any case), or Nothing.</summary>
@@ -102,7 +98,7 @@ Partial Public Class Server
         If (vFilter And 2) <> 0 Then loInstance.Add(QtyLocationsWire(voCalculation, voTemplate, loRows, vFilter))
         If vChildren AndAlso CStr(voTemplate.Attribute("AssemblyType")) = "BUILDINGELEMENT" Then
             loInstance.Add(New XElement(Ns + "AssemblyInstanceList",
-                                        QtyTemplates(voCalculation).Where(Function(t) CStr(t.Attribute("ParentAssemblyID")) = lsID).Select(Function(t) QtyInstanceWire(voCalculation, t, vFilter, False))))
+                                        FindTemplates(voCalculation).Where(Function(t) CStr(t.Attribute("ParentAssemblyID")) = lsID).Select(Function(t) QtyInstanceWire(voCalculation, t, vFilter, False))))
         End If
         Return loInstance
     End Function
@@ -151,14 +147,14 @@ Partial Public Class Server
 
     Private Function Op_getAssemblyQuantityList(ByVal r As Request) As XElement
         Dim loCalculation As XElement = FindCalculation(r.CalculationID)
-        Return QtyCompositesWire(loCalculation, QtyTemplates(loCalculation).Where(Function(t) CStr(t.Attribute("ParentAssemblyID")) = "" AndAlso CStr(t.Attribute("AssemblyType")) = r.Arg("AssemblyType")), r)
+        Return QtyCompositesWire(loCalculation, FindTemplates(loCalculation).Where(Function(t) CStr(t.Attribute("ParentAssemblyID")) = "" AndAlso CStr(t.Attribute("AssemblyType")) = r.Arg("AssemblyType")), r)
     End Function
 
     Private Function Op_getChildAssemblyQuantityList(ByVal r As Request) As XElement
         Dim loCalculation As XElement = FindCalculation(r.CalculationID)
         Dim lsParentID As String = r.Arg("ParentAssemblyTemplateID")
         If QtyTemplate(loCalculation, lsParentID) Is Nothing Then Throw New SoapFault("Assembly template " & lsParentID & " does not exist.")
-        Return QtyCompositesWire(loCalculation, QtyTemplates(loCalculation).Where(Function(t) CStr(t.Attribute("ParentAssemblyID")) = lsParentID), r)
+        Return QtyCompositesWire(loCalculation, FindTemplates(loCalculation).Where(Function(t) CStr(t.Attribute("ParentAssemblyID")) = lsParentID), r)
     End Function
 
     Private Function Op_getAssemblyInstance(ByVal r As Request) As XElement
