@@ -16,14 +16,14 @@ Partial Public Class Server
     End Function
 
     ''' <summary>
-    ''' One composite per template that has items at the location (blank: anywhere), with their
-    ''' summed quantity; an unknown location is a fault.
+    ''' One composite per template that has items at the location (blank: anywhere; any case), with
+    ''' their summed quantity; a location that neither holds items nor is one of the project's is a fault.
     ''' </summary>
-    Private Function ItemComposites(ByVal voTemplates As IEnumerable(Of XElement), ByVal vLocationID As String, ByVal vFilter As Integer) As XElement
+    Private Function ItemComposites(ByVal voCalculation As XElement, ByVal voTemplates As IEnumerable(Of XElement), ByVal vLocationID As String, ByVal vFilter As Integer) As XElement
         Dim loItems As IEnumerable(Of XElement) = Store(Data, "Items").Elements(Ns + "ItemInstance")
         If vLocationID <> "" Then
-            If Not loItems.Any(Function(i) CStr(i.Attribute("LocationID")) = vLocationID) Then Throw New SoapFault("Location " & vLocationID & " does not exist.")
-            loItems = loItems.Where(Function(i) CStr(i.Attribute("LocationID")) = vLocationID).ToList()
+            loItems = loItems.Where(Function(i) String.Equals(CStr(i.Attribute("LocationID")), vLocationID, StringComparison.OrdinalIgnoreCase)).ToList()
+            If Not loItems.Any() AndAlso QtyLocation(voCalculation, vLocationID) Is Nothing Then Throw New SoapFault("Location " & vLocationID & " does not exist.")
         End If
         Dim loList As New XElement(Ns + "ItemComposites")
         For Each loTemplate As XElement In voTemplates
@@ -50,13 +50,13 @@ Partial Public Class Server
     End Function
 
     Private Function Op_getChildItemQuantityList(ByVal r As Request) As XElement
-        Dim loTemplate As XElement = FindTemplate(FindCalculation(r.CalculationID), r.Arg("AssemblyTemplateType"), r.Arg("AssemblyTemplateID"))
-        Return ItemComposites(ChildItemTemplates(loTemplate), r.Arg("LocationID"), CInt(r.Arg("TemplateElementFilter")))
+        Dim loCalculation As XElement = FindCalculation(r.CalculationID)
+        Dim loTemplate As XElement = FindTemplate(loCalculation, r.Arg("AssemblyTemplateType"), r.Arg("AssemblyTemplateID"))
+        Return ItemComposites(loCalculation, ChildItemTemplates(loTemplate), r.Arg("LocationID"), CInt(r.Arg("TemplateElementFilter")))
     End Function
 
     Private Function Op_getItemList(ByVal r As Request) As XElement
-        FindCalculation(r.CalculationID)
-        Return ItemComposites(Store(Data, "ItemTemplates").Elements(Ns + "ItemTemplate"), r.Arg("LocationID"), CInt(r.Arg("TemplateElementFilter")))
+        Return ItemComposites(FindCalculation(r.CalculationID), Store(Data, "ItemTemplates").Elements(Ns + "ItemTemplate"), r.Arg("LocationID"), CInt(r.Arg("TemplateElementFilter")))
     End Function
 
 End Class

@@ -1,5 +1,6 @@
 ' Stand-in for the quantity web service (not the real server): assembly quantities of a calculation.
-' Store: Calculation/Quantities/Q with Source, TemplateID, AssemblyType, Location, Value, Time, ParentID.
+' Store: Calculation/Quantities/Q with Source, TemplateID, AssemblyType, Location, Value, Time, ParentID:
+' one per template and location (blank: not by location), with the source and time that last set it.
 Partial Public Class Server
 
     Private Function QtyRows(ByVal voCalculation As XElement) As List(Of XElement)
@@ -34,8 +35,9 @@ Partial Public Class Server
     End Function
 
     ''' <summary>
-    ''' Replaces the source's quantity of one instance (per location when asked), then its children;
-    ''' an unknown template or location puts the instance into the rejected list.
+    ''' Replaces the template's quantity of one instance (per location when asked), whichever source
+    ''' set it before, then its children; an unknown template or location puts the instance into
+    ''' the rejected list.
     ''' </summary>
     Private Sub QtySetInstance(ByVal voCalculation As XElement, ByVal vSource As String, ByVal vType As String, ByVal vParentID As String,
                                ByVal voInstance As XElement, ByVal vByLocation As Boolean, ByVal vClear As Boolean, ByVal voRejected As XElement)
@@ -48,7 +50,7 @@ Partial Public Class Server
             voRejected.Add(Wire(voInstance, "AssemblyInstance"))
             Return
         End If
-        Dim loMine As Func(Of IEnumerable(Of XElement)) = Function() QtyRows(voCalculation).Where(Function(q) CStr(q.Attribute("Source")) = vSource AndAlso CStr(q.Attribute("TemplateID")) = lsID)
+        Dim loMine As Func(Of IEnumerable(Of XElement)) = Function() QtyRows(voCalculation).Where(Function(q) CStr(q.Attribute("TemplateID")) = lsID)
         If vByLocation Then
             If vClear Then loMine().Where(Function(q) CStr(q.Attribute("Location")) <> "").Remove()
             For Each loLocation As XElement In loLocations
@@ -85,7 +87,7 @@ Partial Public Class Server
     End Function
 
     ''' <summary>
-    ''' A template's instance: the sum over sources, per location when the filter has bit 2 (with
+    ''' A template's instance: the sum over its locations, per location when the filter has bit 2 (with
     ''' the location's description for bit 4), and the child instances when asked.
     ''' </summary>
     Private Function QtyInstanceWire(ByVal voCalculation As XElement, ByVal voTemplate As XElement, ByVal vFilter As Integer, ByVal vChildren As Boolean) As XElement
@@ -128,10 +130,14 @@ Partial Public Class Server
         Return New XElement(Ns + "R", loList)
     End Function
 
-    ''' <summary>The template the request names; unknown, or not under the named parent, is a fault.</summary>
+    ''' <summary>
+    ''' The template the request names, of the named type; unknown, of another type, or not under
+    ''' the named parent of the named parent type, is a fault.
+    ''' </summary>
     Private Function QtyRequestedTemplate(ByVal voCalculation As XElement, ByVal r As Request) As XElement
-        Dim loTemplate As XElement = QtyTemplate(voCalculation, r.Arg("AssemblyTemplateID"))
-        If loTemplate Is Nothing OrElse (r.Arg("ParentAssemblyTemplateID") IsNot Nothing AndAlso CStr(loTemplate.Attribute("ParentAssemblyID")) <> r.Arg("ParentAssemblyTemplateID")) Then
+        Dim loTemplate As XElement = FindTemplate(voCalculation, r.Arg("AssemblyTemplateType"), r.Arg("AssemblyTemplateID"))
+        Dim lsParentID As String = r.Arg("ParentAssemblyTemplateID")
+        If lsParentID IsNot Nothing AndAlso CStr(loTemplate.Attribute("ParentAssemblyID")) <> CStr(FindTemplate(voCalculation, r.Arg("ParentAssemblyTemplateType"), lsParentID).Attribute("ID")) Then
             Throw New SoapFault("Assembly template " & r.Arg("AssemblyTemplateID") & " does not exist.")
         End If
         Return loTemplate

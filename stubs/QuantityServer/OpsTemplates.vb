@@ -107,15 +107,17 @@ Partial Public Class Server
         Return New XElement(Ns + "R", StoreTemplates(loCalculation, Nothing, CStr(loParent.Attribute("ID")), r.ArgList("ChildAssemblyTemplateList"), True))
     End Function
 
-    ''' <summary>Removes the templates of the type and the children under them.</summary>
+    ''' <summary>Removes the templates of the type and the children under them, with their quantities.</summary>
     Private Function Op_deleteAssemblyTemplates(ByVal r As Request) As XElement
         Dim loCalculation As XElement = FindCalculation(r.CalculationID)
         Dim loGone As List(Of XElement) = FindTemplates(loCalculation).Where(Function(t) CStr(t.Attribute("AssemblyType")) = r.Arg("AssemblyType")).ToList()
         Dim loIDs As New HashSet(Of String)(loGone.Select(Function(t) CStr(t.Attribute("ID"))))
         loGone.AddRange(FindTemplates(loCalculation).Where(Function(t) loIDs.Contains(CStr(t.Attribute("ParentAssemblyID")))))
         For Each loTemplate As XElement In loGone.Distinct()
+            loIDs.Add(CStr(loTemplate.Attribute("ID")))
             loTemplate.Remove()
         Next
+        QtyRows(loCalculation).Where(Function(q) loIDs.Contains(CStr(q.Attribute("TemplateID")))).Remove()
         RefreshFlags(loCalculation)
         Return Nothing
     End Function

@@ -16,9 +16,15 @@ Public Class ItemTests
         Return CType(voResult.Payload, tcmItemTemplateList).Cast(Of tcmItemTemplate)().Select(Function(t) t.ID).ToArray()
     End Function
 
-    ''' <summary>A session with a calculation holding one building element of class 21.1; answers its ID.</summary>
+    ''' <summary>
+    ''' A session with a calculation holding one building element of class 21.1, and a location F-3
+    ''' that holds no items; answers the element's ID.
+    ''' </summary>
     Private Shared Function AddWall(ByVal voSession As tcmSession1, ByRef rCalculationID As String) As String
-        StandIn.AddProject(voSession, "I-1", rCalculationID)
+        Dim loLocations As New tcmLocationList()
+        loLocations.Add(New tcmLocation())
+        loLocations(1).Code = "F-3"
+        voSession.addLocationList(StandIn.AddProject(voSession, "I-1", rCalculationID).ID, loLocations)
         Dim loList As New tcmAssemblyTemplateList()
         Dim loWall As New tcmAssemblyTemplate()
         loWall.ClassificationReference.ReferencedItem = "21.1"
@@ -49,7 +55,7 @@ Public Class ItemTests
             Assert.Equal("", Items(q.getChildItemQuantityList(c, lsWall, "BUILDINGELEMENT", False))(1).ItemTemplate.Name)
             Assert.Equal("", Items(q.getChildItemQuantityList2(c, lsWall, "BUILDINGELEMENT"))(1).ItemTemplate.Name)
 
-            Dim loAtL1 As tcmItemCompositeList = Items(q.getItemList(c, "L1"))
+            Dim loAtL1 As tcmItemCompositeList = Items(q.getItemList(c, "l1"))
             Assert.Equal(2, loAtL1.Count())
             Assert.Equal("Brick", loAtL1(1).ItemTemplate.Name)
             Assert.Equal(100.0, loAtL1(1).ItemInstance.Quantity.Value)
@@ -68,6 +74,7 @@ Public Class ItemTests
             Dim loResult As tcmResult = q.getItemList(c, "L9")
             Assert.Equal(Err, loResult.ResultType)
             Assert.Contains("L9", loResult.ErrorMessage.Description)
+            Assert.Equal(Empty, q.getItemList(c, "f-3").ResultType)
             Assert.Equal(Err, q.getChildItemQuantityList(c, "999999", "BUILDINGELEMENT", True).ResultType)
             Assert.Equal(Err, q.getChildItemQuantityTemplateList(c, "COMPONENT", lsWall).ResultType)
 

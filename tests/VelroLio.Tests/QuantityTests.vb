@@ -74,7 +74,7 @@ Public Class QuantityTests
     End Function
 
     <Fact>
-    Public Sub SetQuantitiesPerSourceAndLocation()
+    Public Sub SetReplacesQuantityPerTemplateAndLocation()
         Using loServer As New StandIn()
             Dim loSession As tcmSession1 = loServer.Login()
             Dim lsCalc As String = Nothing
@@ -85,12 +85,12 @@ Public Class QuantityTests
 
             Assert.Equal(Empty, loQS.setAssemblyQuantityList(lsCalc, "COMPONENT", List(Inst(laIDs(0), 3))).ResultType)
             Assert.Equal(Empty, loQS.setAssemblyQuantityList2(lsCalc, "CAD", "COMPONENT", List(Inst(laIDs(0), 4))).ResultType)
-            Assert.Equal(Empty, loQS.setAssemblyQuantityList2(lsCalc, "CAD", "COMPONENT", List(Inst(laIDs(0), 5))).ResultType)
+            Assert.Equal(Empty, loQS.setAssemblyQuantityList2(lsCalc, "Site", "COMPONENT", List(Inst(laIDs(0), 5))).ResultType)
             Assert.Equal(Empty, loQS.setAssemblyQuantityListByLocation(lsCalc, "CAD", "COMPONENT", False, List(Inst(laIDs(1), 0, "A1=2", "B2=6"))).ResultType)
-            Assert.Equal(Empty, loQS.setAssemblyQuantityListByLocation(lsCalc, "CAD", "COMPONENT", True, List(Inst(laIDs(1), 0, "b2=1"))).ResultType)
+            Assert.Equal(Empty, loQS.setAssemblyQuantityListByLocation(lsCalc, "Site", "COMPONENT", True, List(Inst(laIDs(1), 0, "b2=1"))).ResultType)
 
             Dim loRead As tcmResult = loQS.getAssemblyQuantityListByLocation(lsCalc, "COMPONENT", False)
-            Assert.Equal(8.0, Find(loRead, laIDs(0)).Quantity.Value)
+            Assert.Equal(5.0, Find(loRead, laIDs(0)).Quantity.Value)
             Assert.Equal("B2=1", Codes(Find(loRead, laIDs(1)).LocationList))
         End Using
     End Sub
@@ -110,11 +110,11 @@ Public Class QuantityTests
             loQS.setAssemblyQuantityList2(lsCalc, "CAD", "COMPONENT", List(Inst(lsComponent, 3)))
             loQS.setAssemblyQuantityList2(lsCalc, "CAD", "BUILDINGELEMENT", List(loElement))
 
-            Assert.Equal(Empty, loQS.addAssemblyQuantityList(lsCalc, "CAD", "COMPONENT", List(Inst(lsComponent, 5))).ResultType)
+            Assert.Equal(Empty, loQS.addAssemblyQuantityList(lsCalc, "Manual", "COMPONENT", List(Inst(lsComponent, 5))).ResultType)
             loElement = Inst(lsElement, 10)
             loElement.AssemblyType = "BUILDINGELEMENT"
             loElement.AssemblyInstanceList.Add(Inst(lsChild, 20))
-            Assert.Equal(Empty, loQS.addAssemblyQuantityList(lsCalc, "CAD", "BUILDINGELEMENT", List(loElement)).ResultType)
+            Assert.Equal(Empty, loQS.addAssemblyQuantityList(lsCalc, "Manual", "BUILDINGELEMENT", List(loElement)).ResultType)
 
             Assert.Equal(8.0, Find(loQS.getAssemblyQuantityList(lsCalc, "COMPONENT", False), lsComponent).Quantity.Value)
             Assert.Equal(11.0, Find(loQS.getAssemblyQuantityList(lsCalc, "BUILDINGELEMENT", False), lsElement).Quantity.Value)
@@ -133,7 +133,7 @@ Public Class QuantityTests
             Dim loQS As tcmQuantityService1 = loSession.QuantityService
             loQS.setAssemblyQuantityListByLocation(lsCalc, "CAD", "COMPONENT", False, List(Inst(lsID, 0, "A1=4", "B2=7")))
 
-            Assert.Equal(Empty, loQS.addAssemblyQuantityListByLocation(lsCalc, "CAD", "COMPONENT", List(Inst(lsID, 0, "a1=2"))).ResultType)
+            Assert.Equal(Empty, loQS.addAssemblyQuantityListByLocation(lsCalc, "Manual", "COMPONENT", List(Inst(lsID, 0, "a1=2"))).ResultType)
 
             Assert.Equal("A1=6 B2=7", Codes(CType(loQS.getAssemblyInstanceList(lsCalc, lsID, "COMPONENT").Payload, tcmLocationList)))
         End Using
@@ -171,6 +171,7 @@ Public Class QuantityTests
                 Assert.Equal(6.0, Find(loChildren, lsChild).Quantity.Value)
             Next
             Assert.Equal(9.0, CType(loQS.getAssemblyInstance(lsCalc, lsComponent, "COMPONENT").Payload, tcmAssemblyInstance).Quantity.Value)
+            Assert.Equal(Err, loQS.getAssemblyInstance(lsCalc, lsComponent, "BUILDINGELEMENT").ResultType)
             Assert.Equal(6.0, CType(loQS.getAssemblyInstance(lsCalc, lsChild, "COMPONENT", lsElement, "BUILDINGELEMENT").Payload, tcmAssemblyInstance).Quantity.Value)
             Assert.Equal("A1=2 B2=3", Codes(CType(loQS.getAssemblyInstanceList(lsCalc, lsComponent, "COMPONENT").Payload, tcmLocationList)))
         End Using
@@ -182,28 +183,30 @@ Public Class QuantityTests
             Dim loSession As tcmSession1 = loServer.Login()
             Dim lsCalc As String = Nothing
             Dim loProject As tcmProject2 = StandIn.AddProject(loSession, "Q-5", lsCalc)
-            AddLocations(loSession, loProject.ID, "A1", "B2")
+            AddLocations(loSession, loProject.ID, "A1", "B2", "C3", "D4")
             Dim lsID As String = AddTemplates(loSession, lsCalc, "COMPONENT", 1)(0)
             Dim loQS As tcmQuantityService1 = loSession.QuantityService
-            For Each lsSource As String In {"CAD-1", "CAD-2", "Manual"}
-                loQS.setAssemblyQuantityListByLocation(lsCalc, lsSource, "COMPONENT", False, List(Inst(lsID, 0, "A1=1", "B2=10")))
-            Next
+            loQS.setAssemblyQuantityListByLocation(lsCalc, "CAD-1", "COMPONENT", False, List(Inst(lsID, 0, "A1=1", "B2=10", "D4=5")))
+            loQS.setAssemblyQuantityListByLocation(lsCalc, "CAD-2", "COMPONENT", False, List(Inst(lsID, 0, "C3=100")))
+            loQS.setAssemblyQuantityListByLocation(lsCalc, "Manual", "COMPONENT", False, List(Inst(lsID, 0, "D4=1000")))
             Dim lsLater As String = Xml.XmlConvert.ToString(Now.AddHours(1), Xml.XmlDateTimeSerializationMode.Unspecified)
             Dim lsEarlier As String = Xml.XmlConvert.ToString(Now.AddHours(-1), Xml.XmlDateTimeSerializationMode.Unspecified)
             Dim loTotal = Function() CType(loQS.getAssemblyInstance(lsCalc, lsID, "COMPONENT").Payload, tcmAssemblyInstance).Quantity.Value
 
             Assert.Equal("CAD-1 CAD-2 Manual", String.Join(" ", CType(loQS.getSourceList(lsCalc).Payload, tcmSourceList).Cast(Of tcmSource)().Select(Function(s) s.Name)))
             Assert.Equal(OK, loQS.clearExistingQuantities(lsCalc, "Manual").ResultType)
-            Assert.Equal(22.0, loTotal())
+            Assert.Equal(111.0, loTotal())
             Assert.Equal(OK, loQS.deleteQuantities(lsCalc, "CAD", "STARTSWITH", "a1", "", "").ResultType)
-            Assert.Equal(20.0, loTotal())
+            Assert.Equal(110.0, loTotal())
             Assert.Equal(OK, loQS.deleteQuantities(lsCalc, "CAD-1", "MATCH", "", lsLater, "").ResultType)
             Assert.Equal(OK, loQS.deleteQuantities(lsCalc, "CAD-1", "MATCH", "", "", lsEarlier).ResultType)
-            Assert.Equal(20.0, loTotal())
+            Assert.Equal(110.0, loTotal())
             Assert.Equal(OK, loQS.deleteQuantities(lsCalc, "CAD-1", "MATCH", " ", lsEarlier, lsLater).ResultType)
-            Assert.Equal(10.0, loTotal())
+            Assert.Equal(100.0, loTotal())
             Assert.Equal(Err, loQS.deleteQuantities(lsCalc, "CAD-2", "LIKE", "", "", "").ResultType)
-            Assert.Equal(10.0, loTotal())
+            Assert.Equal(100.0, loTotal())
+            Assert.Equal(OK, loQS.deleteAssemblyTemplates(lsCalc, "COMPONENT").ResultType)
+            Assert.Equal(Empty, loQS.getSourceList(lsCalc).ResultType)
         End Using
     End Sub
 
