@@ -50,16 +50,16 @@ Partial Public Class Server
             voRejected.Add(Wire(voInstance, "AssemblyInstance"))
             Return
         End If
-        Dim loMine As Func(Of IEnumerable(Of XElement)) = Function() QtyRows(voCalculation).Where(Function(q) CStr(q.Attribute("TemplateID")) = lsID)
+        Dim loStored As Func(Of IEnumerable(Of XElement)) = Function() QtyRows(voCalculation).Where(Function(q) CStr(q.Attribute("TemplateID")) = lsID)
         If vByLocation Then
-            If vClear Then loMine().Where(Function(q) CStr(q.Attribute("Location")) <> "").Remove()
+            If vClear Then loStored().Where(Function(q) CStr(q.Attribute("Location")) <> "").Remove()
             For Each loLocation As XElement In loLocations
                 Dim lsCode As String = CStr(QtyLocation(voCalculation, CStr(loLocation.Attribute("Code"))).Attribute("Code"))
-                loMine().Where(Function(q) CStr(q.Attribute("Location")) = lsCode).Remove()
+                loStored().Where(Function(q) CStr(q.Attribute("Location")) = lsCode).Remove()
                 QtyAddRow(voCalculation, vSource, loTemplate, lsCode, loLocation.Element(Ns + "Quantity"), vParentID)
             Next
         Else
-            loMine().Remove()
+            loStored().Remove()
             QtyAddRow(voCalculation, vSource, loTemplate, "", voInstance.Element(Ns + "Quantity"), vParentID)
         End If
         For Each loChild As XElement In voInstance.Elements(Ns + "AssemblyInstanceList").Elements(Ns + "AssemblyInstance")
