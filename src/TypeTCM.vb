@@ -1198,6 +1198,10 @@ Public Class tcmTaskAssemblyTemplate
             Result.LaborTemplate = LaborTemplate.loadToType
         End If
 
+        If Not IsNothing(GroupList) Then
+            Result.Groups = GroupList.loadToType
+        End If
+
         If Not IsNothing(SimpleCostTemplate) Then
             Result.SimpleCostTemplate = SimpleCostTemplate.loadToType()
         End If

@@ -198,6 +198,9 @@ ClassInterface(ClassInterfaceType.AutoDual)> Public Class tcmComplexCostItemTemp
         If Not IsNothing(proSimpleCostTemplate) Then
             voComplexCostItemTemplate.SimpleCostTemplate = proSimpleCostTemplate.loadToType()
         End If
+        If Not IsNothing(proGroupList) Then
+            voComplexCostItemTemplate.Groups = proGroupList.loadToType()
+        End If
 
         Return voComplexCostItemTemplate
     End Function

@@ -447,6 +447,17 @@ Public Class tcmGroup
 
         Return vbReturnValue
     End Function
+
+    Friend Function loadToType() As QuantityService.Group
+        Dim voGroup As New QuantityService.Group()
+
+        voGroup.Code = _Code
+        voGroup.Name = _Name
+        voGroup.Category = _Category
+        voGroup.Description = _Description
+
+        Return voGroup
+    End Function
 End Class
 
 <System.Runtime.InteropServices.Guid("FC1F6E9B-2649-468A-A5D0-7429B236629E")> _
@@ -483,6 +494,19 @@ Public Class tcmGroupList
         Next
 
         Return vbReturnValue
+    End Function
+
+    ''' <summary>
+    ''' An empty list gives an empty array, not Nothing.
+    ''' </summary>
+    Friend Function loadToType() As QuantityService.Group()
+        Dim voGroups As New List(Of QuantityService.Group)
+
+        For Each oGroup As tcmGroup In prcGroups
+            voGroups.Add(oGroup.loadToType())
+        Next
+
+        Return voGroups.ToArray
     End Function
 
 End Class

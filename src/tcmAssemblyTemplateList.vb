@@ -46,8 +46,8 @@ Public Class tcmAssemblyTemplateList
 
     ''' <summary>
     ''' Converts back to service templates. Only ID, TemporaryID, AssemblyType, identification,
-    ''' classification, quantity template, description and the simple and complex cost templates
-    ''' are sent. Cost, labor template and groups are not.
+    ''' classification, quantity template, description, the simple and complex cost templates and
+    ''' the groups are sent. Cost and labor template are not.
     ''' </summary>
     Friend Function loadToType() As AssemblyTemplate()
 
@@ -100,6 +100,7 @@ Public Class tcmAssemblyTemplateList
             If Not IsNothing(clsAssTmplt.ComplexCostTemplate) Then
                 loAssTmplt.ComplexCostTemplate = clsAssTmplt.ComplexCostTemplate.loadToType
             End If
+            loAssTmplt.Groups = clsAssTmplt.GroupList.loadToType
             ' i starts at -1 and is raised first, so slots fill from 0. An empty list gives a
             ' zero-length array.
             loRet(i) = loAssTmplt

@@ -9,12 +9,13 @@ Friend Class tcmService1
     ''' <summary>
     ''' This returns True only when the first ExceptionInfo node has code -100002 or -100003. The
     ''' loop stops at that first node even if it does not match, so later ExceptionInfo nodes are
-    ''' never checked.
+    ''' never checked. A fault without a detail element gives False.
     ''' </summary>
     Friend Function IsSessionExpiredError(ByVal voException As System.Web.Services.Protocols.SoapException) As Boolean
         Dim lSessionExpired As Boolean
         Dim i As Integer
 
+        If IsNothing(voException.Detail) Then Return False
         For i = 0 To voException.Detail.ChildNodes.Count - 1
             ' Both sides are upper-cased, so the node name is matched without regard to case.
             If 0 = StrComp(UCase(voException.Detail.ChildNodes(i).Name), UCase("ExceptionInfo")) Then

@@ -245,8 +245,8 @@ Partial Public Class Server
     End Function
 
     Private Shared Function Fault(ByVal vMessage As String, ByVal vCode As String) As String
-        Dim loDetail As New XElement("detail")
-        If vCode IsNot Nothing Then loDetail.Add(New XElement("ExceptionInfo", New XAttribute("Code", vCode)))
+        Dim loDetail As XElement = Nothing
+        If vCode IsNot Nothing Then loDetail = New XElement("detail", New XElement("ExceptionInfo", New XAttribute("Code", vCode)))
         Return Envelope(New XElement(SoapNs + "Fault",
                                      New XElement("faultcode", "soap:Server"),
                                      New XElement("faultstring", vMessage),

@@ -28,6 +28,7 @@ Public Class PlanningTests
             Assert.Equal("2024-04-01T08:00:00", loBack(1).TaskInstance.StartDate)
             Assert.Equal("2024-04-03T17:00:00", loBack(1).TaskInstance.EndDate)
             Assert.Equal(150.0, loBack(1).TaskInstance.LocationList(1).Quantity.Value)
+            Assert.Equal("G1", loBack(1).TaskInstance.LocationList(1).AssemblyList(1).TaskAssemblyTemplate.GroupList(1).Code)
 
             Dim loLock As tcmScheduleLock = CType(loPlanning.getScheduleLockList().Payload, tcmScheduleLockList)(1)
             Assert.Equal(lsProjectID, loLock.ProjectID)

@@ -34,7 +34,7 @@ Public Class TemplateTests
 
     <Fact>
     Public Sub WriteTemplates()
-        Using loServer As New StandIn()
+        Using loServer As New StandIn(, "quantities.xml")
             Dim loSession As tcmSession1 = loServer.Login()
             Dim c As String = Nothing
             StandIn.AddProject(loSession, "T-1", c)
@@ -59,6 +59,13 @@ Public Class TemplateTests
             Assert.Equal(OK, q.deleteAssemblyTemplates(c, "BUILDINGELEMENT").ResultType)
             Assert.Equal(Empty, q.getAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", True).ResultType)
             Assert.Equal({"Brick"}, Descriptions(Payload(q.getAssemblyQuantityTemplateList(c, "COMPONENT", True))))
+
+            ' A stored template's groups and its cost items' groups go back with it.
+            Dim loSlab As tcmAssemblyTemplate = Payload(q.getAssemblyQuantityTemplateList("61", "COMPONENT", True))(3)
+            Assert.Equal(OK, q.setAssemblyTemplateList("61", "COMPONENT", ListOf(loSlab)).ResultType)
+            loSlab = Payload(q.getAssemblyQuantityTemplateList("61", "COMPONENT", True))(3)
+            Assert.Equal("G1", loSlab.GroupList(1).Code)
+            Assert.Equal("G2", loSlab.ComplexCostTemplate.ComplexCostItemTemplateList.Item(1).GroupList(1).Code)
         End Using
     End Sub
 
