@@ -65,6 +65,8 @@ Public Class TraceExtension
    writer.Flush()
 
   Catch ex As Exception
+   ' A failed read or write of the message fails the call with its own error.
+   Throw
   End Try
  End Sub
 

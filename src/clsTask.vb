@@ -168,7 +168,7 @@ End Class
     End Property
 
     Friend Function loadFromType(ByVal voIdentification As TaskIdentification) As Boolean
-        Dim blnSuccess As Boolean = False
+        Dim blnSuccess As Boolean = True
 
         If Not IsNothing(voIdentification.Code) Then
             _Code = voIdentification.Code

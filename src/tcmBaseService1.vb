@@ -22,6 +22,7 @@ Friend Class tcmBaseService1
     ''' fields are applied to the clients built afterwards.
     ''' </summary>
     Private mbUseProxy As Boolean = False
+    Private mbIgnoreSSLCertErrors As Boolean
     Private prResolveTimeout As Integer
     Private prConnectTimeout As Integer
     Private prSendTimeout As Integer
@@ -273,6 +274,13 @@ Friend Class tcmBaseService1
                                                   msProxyPassword)
         End If
 
+        ' Certificate errors are ignored for this session's clients only. Their connections are
+        ' kept apart, so that no other client reuses a connection whose certificate went unchecked.
+        If mbIgnoreSSLCertErrors Then
+            voService.ServerCertificateValidationCallback = AddressOf MyCertificatePolicy.ValidateCertificate
+            voService.ConnectionGroupName = "IgnoreSSLCertErrors"
+        End If
+
         ' Any value of zero or below becomes -1, the infinite timeout of SoapHttpClientProtocol.
         vTimeout = prReceiveTimeout
         If vTimeout <= 0 Then
@@ -404,6 +412,10 @@ Friend Class tcmBaseService1
         prConnectTimeout = ConnectTimeout
         prSendTimeout = SendTimeout
         prReceiveTimeout = ReceiveTimeout
+    End Sub
+
+    Friend Sub SetIgnoreSSLCertErrors(IgnoreSSLCertErrors As Boolean)
+        mbIgnoreSSLCertErrors = IgnoreSSLCertErrors
     End Sub
 
     ''' <summary>

@@ -555,9 +555,7 @@ Public Class tcmSession1
     End Property
 
     Private Sub SetIgnoreSSLCertError()
-        If (_IgnoreSSLCertErrors Or msIgnoreSSLCertErrorFlag <> 0) Then
-            System.Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf MyCertificatePolicy.ValidateCertificate
-        End If
+        moBaseService.SetIgnoreSSLCertErrors(_IgnoreSSLCertErrors Or msIgnoreSSLCertErrorFlag <> 0)
     End Sub
 
     Private Function getServiceURL(ByVal eService As tcmServices, Optional ByVal BaseURL As String = "") As String

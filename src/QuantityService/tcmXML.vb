@@ -132,6 +132,12 @@ Namespace QuantityService
         Private useDefaultCredentialsSetExplicitly As Boolean
         
         ''' <summary>
+        ''' Checks the server certificate of this client's requests only; Nothing leaves the check
+        ''' to the default validation.
+        ''' </summary>
+        Friend ServerCertificateValidationCallback As System.Net.Security.RemoteCertificateValidationCallback
+        
+        ''' <summary>
         ''' Builds the Basic header by hand when PreAuthenticate is on, so the credentials go out on
         ''' every request, including the first. Example: user "a" and password "b" give "a:b", whose
         ''' UTF-8 bytes encode to "Basic YTpi".
@@ -140,6 +146,7 @@ Namespace QuantityService
             ' The cast assumes the base class returns an HttpWebRequest, since a header is set on
             ' it below.
             Dim request As System.Net.HttpWebRequest = CType(MyBase.GetWebRequest(uri),System.Net.HttpWebRequest)
+            request.ServerCertificateValidationCallback = Me.ServerCertificateValidationCallback
             If Me.PreAuthenticate Then
                 ' Only a credential registered for this uri under the "Basic" scheme is used.
                 Dim credential As System.Net.NetworkCredential = Me.Credentials.GetCredential(uri, "Basic")

@@ -45,23 +45,18 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
-    Public Sub IgnoringCertificateErrorsInstallsCallback()
-        Using loServer As New StandIn()
-            Try
-                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
-                Dim loSession As New tcmSession1()
-                loSession.SetIgnoreServerSSLCertErrorFlag(1)
-                loSession.login(loServer.Url, "anna", "secret")
-                Assert.NotNull(System.Net.ServicePointManager.ServerCertificateValidationCallback)
+    Public Sub IgnoringCertificateErrorsHoldsForThatSessionOnly()
+        Using loServer As New StandIn(), loFront As New TlsFront(New Uri(loServer.Url).Port)
+            Dim loFlagged As New tcmSession1()
+            loFlagged.SetIgnoreServerSSLCertErrorFlag(1)
+            Assert.Equal(tcmResult.tcmResultType.tcmResultOK, loFlagged.login(loFront.Url, "anna", "secret").ResultType)
+            Assert.Equal(tcmResult.tcmResultType.tcmResultError, New tcmSession1().login(loFront.Url, "anna", "secret").ResultType)
 
-                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
-                loSession = New tcmSession1()
-                loSession.IgnoreSSLCertErrors = True
-                loSession.login(loServer.Url, "anna", "secret")
-                Assert.NotNull(System.Net.ServicePointManager.ServerCertificateValidationCallback)
-            Finally
-                System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
-            End Try
+            Dim loSession As New tcmSession1()
+            loSession.IgnoreSSLCertErrors = True
+            Assert.Equal(tcmResult.tcmResultType.tcmResultOK, loSession.login(loFront.Url, "anna", "secret").ResultType)
+            loSession.IgnoreSSLCertErrors = False
+            Assert.Equal(tcmResult.tcmResultType.tcmResultError, loSession.addProject("", "P-1", "Project P-1").ResultType)
         End Using
     End Sub
 
@@ -163,5 +158,75 @@ Public Class TinyProxy
         If Not moProcess.HasExited Then moProcess.Kill()
         moProcess.WaitForExit()
         IO.Directory.Delete(msDir, True)
+    End Sub
+End Class
+
+''' <summary>
+''' A TLS front on a free loopback port that passes each connection on to a local port. Its
+''' certificate is self-signed, made by openssl for this front, so no client trusts it.
+''' </summary>
+Public Class TlsFront
+    Implements IDisposable
+
+    Public ReadOnly Url As String
+    Private ReadOnly miTargetPort As Integer
+    Private ReadOnly moCertificate As System.Security.Cryptography.X509Certificates.X509Certificate2
+    Private ReadOnly moListener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+
+    Public Sub New(ByVal vTargetPort As Integer)
+        miTargetPort = vTargetPort
+        Dim lsDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "tlsfront-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(lsDir)
+        Try
+            OpenSsl(lsDir, "req -x509 -newkey rsa:2048 -nodes -keyout key.pem -out cert.pem -days 1 -subj /CN=127.0.0.1")
+            ' Mono reads PKCS#12 files only with these older algorithms.
+            OpenSsl(lsDir, "pkcs12 -export -out cert.pfx -inkey key.pem -in cert.pem -passout pass: -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1")
+            moCertificate = New System.Security.Cryptography.X509Certificates.X509Certificate2(IO.Path.Combine(lsDir, "cert.pfx"), "")
+        Finally
+            IO.Directory.Delete(lsDir, True)
+        End Try
+        moListener.Start()
+        Url = "https://127.0.0.1:" & CType(moListener.LocalEndpoint, System.Net.IPEndPoint).Port & "/"
+        Dim loThread As New Threading.Thread(AddressOf Accept)
+        loThread.IsBackground = True
+        loThread.Start()
+    End Sub
+
+    Private Shared Sub OpenSsl(ByVal vDir As String, ByVal vArguments As String)
+        Using loProcess As Process = Process.Start(New ProcessStartInfo("openssl", vArguments) With {.WorkingDirectory = vDir, .UseShellExecute = False, .RedirectStandardError = True})
+            loProcess.StandardError.ReadToEnd()
+            loProcess.WaitForExit()
+            If loProcess.ExitCode <> 0 Then Throw New Exception("openssl " & vArguments & " failed")
+        End Using
+    End Sub
+
+    Private Sub Accept()
+        Do
+            Dim loClient As System.Net.Sockets.TcpClient
+            Try
+                loClient = moListener.AcceptTcpClient()
+            Catch ex As Exception
+                Exit Do
+            End Try
+            Threading.ThreadPool.QueueUserWorkItem(Sub(state) Pass(loClient))
+        Loop
+    End Sub
+
+    ''' <summary>Copies both ways until either side closes; a failed handshake ends it.</summary>
+    Private Sub Pass(ByVal voClient As System.Net.Sockets.TcpClient)
+        Try
+            Using loTls As New System.Net.Security.SslStream(voClient.GetStream()), loTarget As New System.Net.Sockets.TcpClient("127.0.0.1", miTargetPort)
+                loTls.AuthenticateAsServer(moCertificate)
+                Dim loBack As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() loTarget.GetStream().CopyTo(loTls))
+                loTls.CopyTo(loTarget.GetStream())
+                loTarget.Client.Shutdown(System.Net.Sockets.SocketShutdown.Send)
+                loBack.Wait()
+            End Using
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        moListener.Stop()
     End Sub
 End Class
