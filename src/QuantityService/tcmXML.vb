@@ -131,11 +131,7 @@ Namespace QuantityService
         
         Private useDefaultCredentialsSetExplicitly As Boolean
         
-        ''' <summary>
-        ''' Checks the server certificate of this client's requests only; Nothing leaves the check
-        ''' to the default validation.
-        ''' </summary>
-        Friend ServerCertificateValidationCallback As System.Net.Security.RemoteCertificateValidationCallback
+        Private serverCertificateValidationCallbackField As System.Net.Security.RemoteCertificateValidationCallback
         
         ''' <summary>
         ''' Builds the Basic header by hand when PreAuthenticate is on, so the credentials go out on
@@ -183,6 +179,19 @@ Namespace QuantityService
                 Me.useDefaultCredentialsSetExplicitly = true
             End If
         End Sub
+        
+        ''' <summary>
+        ''' Checks the server certificate of this client's requests only; Nothing leaves the check
+        ''' to the default validation.
+        ''' </summary>
+        Friend Property ServerCertificateValidationCallback() As System.Net.Security.RemoteCertificateValidationCallback
+            Get
+                Return Me.serverCertificateValidationCallbackField
+            End Get
+            Set
+                Me.serverCertificateValidationCallbackField = value
+            End Set
+        End Property
         
         ''' <summary>
         ''' Shadows hides the base member, so this property and the Url and UseDefaultCredentials
