@@ -137,7 +137,7 @@ Friend Class tcmBaseService1
                         ' can itself renew the session, which changes msSessionID for every later
                         ' call.
                         moChildCreatedQuantities = getChildAssemblyQuantityList(vCalculationID, miTemplateID.ToString, _
-                                                                                "BUILDINGELEMENT", 0, 1)
+                                                                                "BUILDINGELEMENT", AssemblyExpansionOption.AssemblyNoSubAssemblies, 1)
 
                         ' An Empty or Error answer skips this parent's children silently; their
                         ' quantities are then sent as passed in.
@@ -254,7 +254,7 @@ Friend Class tcmBaseService1
             ' A non-numeric or empty port leaves vProxyPort at 0.
             Integer.TryParse(msProxyPort, vProxyPort)
 
-            ' The system proxy is not chosen by flag here; SetProxyToWSRererence falls back to it
+            ' The system proxy is not chosen by flag here; SetProxyToWSReference falls back to it
             ' by itself when the proxy address is blank.
             vUseSystemProxy = False
             ' Without a proxy user the proxy receives the current Windows identity instead of a
@@ -265,7 +265,7 @@ Friend Class tcmBaseService1
                 vUseDefaultCredentials = False
             End If
 
-            tcmBaseService1.SetProxyToWSRererence(voService, _
+            tcmBaseService1.SetProxyToWSReference(voService, _
                                                   vUseSystemProxy, _
                                                   msProxyAddress, _
                                                   vProxyPort, _
@@ -308,7 +308,7 @@ Friend Class tcmBaseService1
         Dim muCurAssemblyInstance As tcmAssemblyInstance
         Dim miAssemblyTemplateID As Integer
         Dim muMatchingLocation As tcmLocation
-        Dim msLocationID As String
+        Dim msLocationCode As String
 
         Try
             ' Starts as OK; unmatched templates and locations never turn the result into an error.
@@ -331,12 +331,12 @@ Friend Class tcmBaseService1
                         ' is the caller's.
                         For Each muLocation As tcmLocation In moAssemblyInstance.LocationList
                             If Not IsNothing(muLocation.Quantity) Then
-                                msLocationID = muLocation.Code
+                                msLocationCode = muLocation.Code
 
                                 ' Blank or whitespace-only codes are skipped, so unnamed locations
                                 ' are never merged with each other.
-                                If Len(Trim(msLocationID)) > 0 Then
-                                    muMatchingLocation = GetLocationFromInstance(muCurAssemblyInstance, msLocationID)
+                                If Len(Trim(msLocationCode)) > 0 Then
+                                    muMatchingLocation = GetLocationFromInstance(muCurAssemblyInstance, msLocationCode)
 
                                     ' The matching current location needs its own Quantity object;
                                     ' without one the new value stays as passed in.
@@ -479,7 +479,7 @@ Friend Class tcmBaseService1
     Friend Function getVersion(ServerURL As String) As tcmResult
         Dim moResult As New tcmResult()
         Dim moError As tcmErrorMessage = New tcmErrorMessage()
-        Dim moCreateSessionResponse As VelroLio.QuantityService.VersionResponse
+        Dim moVersionResponse As VelroLio.QuantityService.VersionResponse
         Dim moVersion As New tcmServerVersion()
         Dim WS As VelroLio.QuantityService.tcmXML = Nothing
 
@@ -491,9 +491,9 @@ Friend Class tcmBaseService1
                                                 "",
                                                 "",
                                                 "")
-            moCreateSessionResponse = WS.getVersion()
+            moVersionResponse = WS.getVersion()
 
-            If moVersion.loadFromType(moCreateSessionResponse) Then
+            If moVersion.loadFromType(moVersionResponse) Then
                 moResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                 moResult.setPayload(moVersion)
             Else
@@ -510,9 +510,9 @@ Friend Class tcmBaseService1
             ' Second and last attempt. If building the client threw, WS is still Nothing here, and
             ' the exception this retry raises becomes the reported error.
             Try
-                moCreateSessionResponse = WS.getVersion()
+                moVersionResponse = WS.getVersion()
 
-                If moVersion.loadFromType(moCreateSessionResponse) Then
+                If moVersion.loadFromType(moVersionResponse) Then
                     moResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                     moResult.setPayload(moVersion)
                 Else
@@ -527,7 +527,7 @@ Friend Class tcmBaseService1
             ' Disposes the client on every path, including after the retry.
             If Not IsNothing(WS) Then WS.Dispose()
             WS = Nothing
-            moCreateSessionResponse = Nothing
+            moVersionResponse = Nothing
             moVersion = Nothing
         End Try
 
@@ -650,9 +650,8 @@ Friend Class tcmBaseService1
                                        ParentID As String, _
                                        Name As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseDeleteExternalData As VelroLio.QuantityService.deleteExternalDataResponse = Nothing
         Dim muName As New tcmExternalDataName()
 
@@ -672,10 +671,10 @@ Friend Class tcmBaseService1
                     ' carries that new ID. A failed login is reported with its own error message.
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             ' Building the client here rather than reusing the first one matters:
                             ' the first client's header still holds the expired ID.
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
@@ -684,11 +683,10 @@ Friend Class tcmBaseService1
                         Else
                             ' The login error replaces the original expiry fault; no request is
                             ' retried.
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
                 ' Reached after either attempt; the returned name becomes the payload unless an
@@ -709,7 +707,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseDeleteExternalData = Nothing
                 muName = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -732,9 +730,8 @@ Friend Class tcmBaseService1
                                     Name As String, _
                                     Data As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseSetExternalData As VelroLio.QuantityService.setExternalDataResponse = Nothing
         Dim muName As New tcmExternalDataName()
 
@@ -749,19 +746,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseSetExternalData = moWS.setExternalData(ReturnParentTypeFromString(ParentType), ParentID, SourceName, Name, Data)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -788,7 +784,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseSetExternalData = Nothing
                 muName = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -809,9 +805,8 @@ Friend Class tcmBaseService1
                                     ParentID As String, _
                                     Name As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseGetExternalData As VelroLio.QuantityService.getExternalDataResponse = Nothing
         Dim muExternalData As New tcmExternalData()
 
@@ -826,19 +821,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseGetExternalData = moWS.getExternalData(ReturnParentTypeFromString(ParentType), ParentID, Name)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -863,7 +857,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseGetExternalData = Nothing
                 muExternalData = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -885,9 +879,8 @@ Friend Class tcmBaseService1
                                         ParentID As String, _
                                         GetData As Boolean) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseGetExternalDataList As VelroLio.QuantityService.getExternalDataListResponse = Nothing
         Dim muExternalDataList As New tcmExternalDataList()
 
@@ -902,19 +895,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseGetExternalDataList = moWS.getExternalDataList(ReturnParentTypeFromString(ParentType), ParentID, GetData)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -944,7 +936,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseGetExternalDataList = Nothing
                 muExternalDataList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -962,9 +954,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getProjectList() As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseProjectList As VelroLio.QuantityService.ProjectListResponse = Nothing
         Dim moProjectList As New tcmProjectList()
 
@@ -980,19 +971,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                 moResponseProjectList = moWS.getProjectList(True, 1)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1019,7 +1009,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseProjectList = Nothing
                 moProjectList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1039,9 +1029,8 @@ Friend Class tcmBaseService1
     Friend Function getProjectList2(ByVal WithDetails As Boolean, _
                                     Optional ByVal ActiveProjectsOnly As Boolean = True) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseProjectList As VelroLio.QuantityService.ProjectList2Response = Nothing
         Dim moProjectList As New tcmProjectList()
 
@@ -1057,19 +1046,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                 moResponseProjectList = moWS.getProjectList2(WithDetails, 15, ActiveProjectsOnly)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1097,7 +1085,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseProjectList = Nothing
                 moProjectList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1133,17 +1121,17 @@ Friend Class tcmBaseService1
                     ' Only an expired session is retried; any other fault is mapped and recorded
                     ' below.
                     If moService1.IsSessionExpiredError(ex) Then
-                        Dim moResultT2 As New tcmResult()
+                        Dim moSessionResult As New tcmResult()
 
                         ' Stores the new session ID before the second call, so the client built
                         ' inside voWSCall picks it up.
-                        moResultT2 = Me.createSession()
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        moSessionResult = Me.createSession()
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             ' Second and last attempt. A fault here bypasses the inner handler and
                             ' lands in the outer Catch.
                             voWSCall.Invoke(True)
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
 
                     Else
@@ -1183,26 +1171,25 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getProjectList3(WithDetails As Boolean, ActiveProjectsOnly As Boolean, Status As String) As tcmResult
         Dim moProjectResponse As VelroLio.QuantityService.ProjectList3Response = Nothing
-        Dim moResult As New tcmResult()
         Dim moProjectList As New tcmProjectList2()
 
         ' The lambda reads msSessionID when it runs, so a retry after renewal uses the new ID.
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                      moProjectResponse = moWS.getProjectList3(WithDetails, ActiveProjectsOnly, ReturnStatusFilterFromString(Status))
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moProjectResponse) Then
                                      If Not IsNothing(moProjectResponse.Projects) AndAlso moProjectResponse.Projects.Length > 0 Then
                                          If moProjectList.loadFromType(moProjectResponse.Projects) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moProjectList)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moProjectList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -1214,9 +1201,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getProjectUnits(ProjectID As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseDefUnitList As VelroLio.QuantityService.ProjectUnitsResponse = Nothing
         Dim muDefUnitList As New tcmUnitDefinitionList()
 
@@ -1232,19 +1218,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                 moResponseDefUnitList = moWS.getProjectUnits()
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1272,7 +1257,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseDefUnitList = Nothing
                 muDefUnitList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1290,9 +1275,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getProjectCalculationList(ProjectID As String, ElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseCalculationList As VelroLio.QuantityService.ProjectCalculationListResponse = Nothing
         Dim muCalculationList As New tcmCalculationList()
 
@@ -1307,19 +1291,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                 moResponseCalculationList = moWS.getProjectCalculationList(ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1346,7 +1329,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseCalculationList = Nothing
                 muCalculationList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1369,9 +1352,8 @@ Friend Class tcmBaseService1
                                                  TemplateElementFilter As Integer, _
                                                  InstanceElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAssemblyQuantityList As VelroLio.QuantityService.ChildAssemblyQuantityListResponse = Nothing
         Dim muAssemblyCompositeList As New tcmAssemblyCompositeList()
 
@@ -1388,19 +1370,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseAssemblyQuantityList = moWS.getChildAssemblyQuantityList(ReturnParentAssemblyTypeFromString(ParentAssemblyTemplateType), ParentAssemblyTemplateID, TemplateElementFilter, InstanceElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1430,7 +1411,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAssemblyQuantityList = Nothing
                 muAssemblyCompositeList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1452,9 +1433,8 @@ Friend Class tcmBaseService1
                                             TemplateElementFilter As Integer, _
                                             InstanceElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAssemblyQuantityList As VelroLio.QuantityService.AssemblyQuantityListResponse = Nothing
         Dim muAssemblyCompositeList As New tcmAssemblyCompositeList()
 
@@ -1469,19 +1449,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseAssemblyQuantityList = moWS.getAssemblyQuantityList(ReturnAssemblyTypeFromString(AssemblyType), TemplateElementFilter, InstanceElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1511,7 +1490,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAssemblyQuantityList = Nothing
                 muAssemblyCompositeList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1532,9 +1511,8 @@ Friend Class tcmBaseService1
                                                     AssemblyType As String, _
                                                     ElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAssemblyQuantityTemplateList As VelroLio.QuantityService.AssemblyQuantityTemplateListResponse = Nothing
         Dim muAssemblyTemplateList As New tcmAssemblyTemplateList()
 
@@ -1549,19 +1527,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseAssemblyQuantityTemplateList = moWS.getAssemblyQuantityTemplateList(ReturnAssemblyQuantityTemplateTypeFromString(AssemblyType), ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1591,7 +1568,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAssemblyQuantityTemplateList = Nothing
                 muAssemblyTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1609,9 +1586,8 @@ Friend Class tcmBaseService1
     Friend Function getItemQuantityTemplateList(CalculationID As String, _
                                                 ElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseItemQuantityTemplateList As VelroLio.QuantityService.ItemQuantityTemplateListResponse = Nothing
         Dim muItemQuantityTemplateList As New tcmItemTemplateList()
 
@@ -1626,19 +1602,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseItemQuantityTemplateList = moWS.getItemQuantityTemplateList(ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1668,7 +1643,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseItemQuantityTemplateList = Nothing
                 muItemQuantityTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1688,9 +1663,8 @@ Friend Class tcmBaseService1
                                                      ParentAssemblyTemplateID As String, _
                                                      ElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseItemQuantityTemplateList As VelroLio.QuantityService.ChildItemQuantityTemplateListResponse = Nothing
         Dim muItemQuantityTemplateList As New tcmItemTemplateList()
 
@@ -1708,19 +1682,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseItemQuantityTemplateList = moWS.getChildItemQuantityTemplateList(ReturnParentAssemblyTemplateTypeFromString(ParentAssemblyTemplateType), ParentAssemblyTemplateID, ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1750,7 +1723,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseItemQuantityTemplateList = Nothing
                 muItemQuantityTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1770,9 +1743,8 @@ Friend Class tcmBaseService1
                                                          ParentAssemblyTemplateID As String, _
                                                          ElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAssemblyTemplateList As VelroLio.QuantityService.ChildAssemblyQuantityTemplateListResponse = Nothing
         Dim muAssemblyTemplateList As New tcmAssemblyTemplateList()
 
@@ -1787,19 +1759,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseAssemblyTemplateList = moWS.getChildAssemblyQuantityTemplateList(ReturnParentAssemblyTypeFromString(ParentAssemblyTemplateType), ParentAssemblyTemplateID, ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1829,7 +1800,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAssemblyTemplateList = Nothing
                 muAssemblyTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1851,9 +1822,8 @@ Friend Class tcmBaseService1
                                             AssemblyType As String, _
                                             AssemblyInstanceList As tcmAssemblyInstanceList) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseSetAssemblyQuantityList As VelroLio.QuantityService.SetAssemblyQuantityListResponse = Nothing
         Dim muRejectedAssemblyInstanceList As New tcmAssemblyInstanceList()
 
@@ -1868,21 +1838,20 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             ' loadToType runs again for the retry, so the list is converted afresh
                             ' from its current state.
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseSetAssemblyQuantityList = moWS.setAssemblyQuantityList(SourceName, ReturnAssemblyTypeFromString(AssemblyType), AssemblyInstanceList.loadToType())
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -1911,7 +1880,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseSetAssemblyQuantityList = Nothing
                 muRejectedAssemblyInstanceList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -1934,32 +1903,32 @@ Friend Class tcmBaseService1
                                             SourceName As String, _
                                             AssemblyType As String, _
                                             AssemblyInstanceList As tcmAssemblyInstanceList) As tcmResult
-        Dim moCurrentQuantityList As New tcmResult()
+        Dim moCurrentQuantityResult As New tcmResult()
         Dim moResult As New tcmResult()
-        Dim moCurAssemblyInstanceList As tcmAssemblyCompositeList
+        Dim moCurAssemblyCompositeList As tcmAssemblyCompositeList
         Dim moError As New tcmErrorMessage()
         Dim moSumResult As New tcmResult()
 
         Try
             ' Filters 0 and 1 match the ones SumAssemblyInstanceQuantities uses for the child
             ' read.
-            moCurrentQuantityList = getAssemblyQuantityList(CalculationID, _
+            moCurrentQuantityResult = getAssemblyQuantityList(CalculationID, _
                                                             AssemblyType, _
-                                                            0, _
+                                                            AssemblyExpansionOption.AssemblyNoSubAssemblies, _
                                                             1)
 
             ' A failed read is returned as it is, and nothing is written.
-            If moCurrentQuantityList.ResultType = tcmResult.tcmResultType.tcmResultError Then
-                moResult = moCurrentQuantityList
+            If moCurrentQuantityResult.ResultType = tcmResult.tcmResultType.tcmResultError Then
+                moResult = moCurrentQuantityResult
                 Exit Try
-            ElseIf moCurrentQuantityList.ResultType = tcmResult.tcmResultType.tcmResultEmpty Then
+            ElseIf moCurrentQuantityResult.ResultType = tcmResult.tcmResultType.tcmResultEmpty Then
                 moSumResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
             Else
-                moCurAssemblyInstanceList = CType(moCurrentQuantityList.Payload, tcmAssemblyCompositeList)
+                moCurAssemblyCompositeList = CType(moCurrentQuantityResult.Payload, tcmAssemblyCompositeList)
 
                 ' Mutates AssemblyInstanceList before anything is written.
                 moSumResult = SumAssemblyInstanceQuantities(AssemblyInstanceList, _
-                                                            moCurAssemblyInstanceList, _
+                                                            moCurAssemblyCompositeList, _
                                                             CalculationID)
             End If
 
@@ -1985,7 +1954,7 @@ Friend Class tcmBaseService1
             moResult.setErrorMessage(moError)
         Finally
             moError = Nothing
-            moCurrentQuantityList = Nothing
+            moCurrentQuantityResult = Nothing
         End Try
 
         Return moResult
@@ -2001,26 +1970,26 @@ Friend Class tcmBaseService1
                                                       SourceName As String, _
                                                       AssemblyType As String, _
                                                       AssemblyInstanceList As tcmAssemblyInstanceList) As tcmResult
-        Dim moCurrentQuantityList As New tcmResult()
+        Dim moCurrentQuantityResult As New tcmResult()
         Dim moResult As New tcmResult()
-        Dim moCurAssemblyInstanceList As tcmAssemblyCompositeList = New tcmAssemblyCompositeList()
+        Dim moCurAssemblyCompositeList As tcmAssemblyCompositeList = New tcmAssemblyCompositeList()
         Dim moError As New tcmErrorMessage()
         Dim moSumResult As New tcmResult()
 
         Try
             ' Reads with instance filter 2, where addAssemblyQuantityList uses 1.
-            moCurrentQuantityList = getAssemblyQuantityList(CalculationID, AssemblyType, 0, 2)
+            moCurrentQuantityResult = getAssemblyQuantityList(CalculationID, AssemblyType, AssemblyExpansionOption.AssemblyNoSubAssemblies, 2)
 
-            If moCurrentQuantityList.ResultType = tcmResult.tcmResultType.tcmResultError Then
-                moResult = moCurrentQuantityList
+            If moCurrentQuantityResult.ResultType = tcmResult.tcmResultType.tcmResultError Then
+                moResult = moCurrentQuantityResult
                 Exit Try
-            ElseIf moCurrentQuantityList.ResultType = tcmResult.tcmResultType.tcmResultEmpty Then
+            ElseIf moCurrentQuantityResult.ResultType = tcmResult.tcmResultType.tcmResultEmpty Then
                 moSumResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
             Else
-                moCurAssemblyInstanceList = CType(moCurrentQuantityList.Payload, tcmAssemblyCompositeList)
+                moCurAssemblyCompositeList = CType(moCurrentQuantityResult.Payload, tcmAssemblyCompositeList)
 
                 moSumResult = SumAssemblyInstanceQuantitiesByLocation(AssemblyInstanceList, _
-                                                                      moCurAssemblyInstanceList, _
+                                                                      moCurAssemblyCompositeList, _
                                                                       CalculationID)
             End If
 
@@ -2040,7 +2009,7 @@ Friend Class tcmBaseService1
             moError = tcmService1.getError(poException)
             moResult.setErrorMessage(moError)
         Finally
-            moCurrentQuantityList = Nothing
+            moCurrentQuantityResult = Nothing
             moError = Nothing
         End Try
 
@@ -2058,9 +2027,8 @@ Friend Class tcmBaseService1
                                                       ClearQuantities As Boolean, _
                                                       AssemblyInstanceList As tcmAssemblyInstanceList) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseSetAssemblyQuantityListByLocation As VelroLio.QuantityService.SetAssemblyQuantityListByLocationResponse = Nothing
         Dim muRejectedAssemblyInstanceList As New tcmAssemblyInstanceList()
 
@@ -2075,19 +2043,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseSetAssemblyQuantityListByLocation = moWS.setAssemblyQuantityListByLocation(SourceName, ReturnAssemblyTypeFromString(AssemblyType), ClearQuantities, AssemblyInstanceList.loadToType())
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2115,7 +2082,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseSetAssemblyQuantityListByLocation = Nothing
                 muRejectedAssemblyInstanceList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2136,9 +2103,8 @@ Friend Class tcmBaseService1
                                                  ParentAssemblyTemplateID As String, _
                                                  ChildAssemblyTemplateList As tcmAssemblyTemplateList) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAddChildAssemblyTemplateList As VelroLio.QuantityService.AddChildAssemblyTemplateListResponse = Nothing
         Dim muResultAssemblyTemplateList As New tcmAssemblyTemplateList()
 
@@ -2153,19 +2119,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseAddChildAssemblyTemplateList = moWS.addChildAssemblyTemplateList(ReturnParentAssemblyTypeFromString(ParentAssemblyType), ParentAssemblyTemplateID, ChildAssemblyTemplateList.loadToType())
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2193,7 +2158,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAddChildAssemblyTemplateList = Nothing
                 muResultAssemblyTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2214,9 +2179,8 @@ Friend Class tcmBaseService1
                                                  ParentAssemblyTemplateID As String, _
                                                  ChildAssemblyTemplateList As tcmAssemblyTemplateList) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseSetChildAssemblyTemplateList As VelroLio.QuantityService.SetChildAssemblyTemplateListResponse = Nothing
         Dim muResultAssemblyTemplateList As New tcmAssemblyTemplateList()
 
@@ -2231,19 +2195,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseSetChildAssemblyTemplateList = moWS.setChildAssemblyTemplateList(ReturnParentAssemblyTypeFromString(ParentAssemblyType), ParentAssemblyTemplateID, ChildAssemblyTemplateList.loadToType())
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2271,7 +2234,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseSetChildAssemblyTemplateList = Nothing
                 muResultAssemblyTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2292,9 +2255,8 @@ Friend Class tcmBaseService1
                                             AssemblyTemplateList As tcmAssemblyTemplateList,
                                             vSaveTags As Boolean) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAddAssemblyTemplateList As VelroLio.QuantityService.AddAssemblyTemplateListResponse = Nothing
         Dim muResultAssemblyTemplateList As New tcmAssemblyTemplateList()
 
@@ -2316,10 +2278,10 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 ' The retry repeats the same choice, so both attempts go to the
                                 ' same operation.
@@ -2331,11 +2293,10 @@ Friend Class tcmBaseService1
                                 End If
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2363,7 +2324,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAddAssemblyTemplateList = Nothing
                 muResultAssemblyTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2381,15 +2342,15 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function deleteAssemblyTemplates(CalculationID As String,
                                             AssemblyType As String) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                      moWS.deleteAssemblyTemplates(ReturnAssemblyTypeFromString(AssemblyType))
                                  End Using
-                             End Sub, Sub(voExecuteWSCallvaliV)
+                             End Sub, Sub(voResult)
                                           ' Keeps an error set by ExecuteWSCall; otherwise marks
                                           ' success.
-                                          If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                              voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                          If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                              voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                           End If
 
                                       End Sub)
@@ -2404,9 +2365,8 @@ Friend Class tcmBaseService1
                                             AssemblyType As String, _
                                             AssemblyTemplateList As tcmAssemblyTemplateList) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseSetAssemblyTemplateList As VelroLio.QuantityService.SetAssemblyTemplateListResponse = Nothing
         Dim muResultAssemblyTemplateList As New tcmAssemblyTemplateList()
 
@@ -2421,19 +2381,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseSetAssemblyTemplateList = moWS.setAssemblyTemplateList(ReturnAssemblyTypeFromString(AssemblyType), AssemblyTemplateList.loadToType())
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2461,7 +2420,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseSetAssemblyTemplateList = Nothing
                 muResultAssemblyTemplateList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2480,7 +2439,7 @@ Friend Class tcmBaseService1
     Friend Function clearExistingQuantities(CalculationID As String, _
                                             SourceName As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage()
 
         If msSessionID <> "" Then
@@ -2493,15 +2452,15 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moWS.clearExistingQuantities(SourceName)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
                         moError = tcmService1.getSOAPError(muSoapEx)
@@ -2523,7 +2482,7 @@ Friend Class tcmBaseService1
                 moError = tcmService1.getError(poException)
                 moResult.setErrorMessage(moError)
             Finally
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2546,7 +2505,7 @@ Friend Class tcmBaseService1
                                      StartTime As String,
                                      EndTime As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage()
 
         If msSessionID <> "" Then
@@ -2572,10 +2531,10 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moWS.deleteQuantities(SourceName,
                                                       ReturnSourceNameOperatorFromString(SourceNameOperator),
@@ -2584,7 +2543,7 @@ Friend Class tcmBaseService1
                                                       mnEndTime)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
                         moError = tcmService1.getSOAPError(muSoapEx)
@@ -2604,7 +2563,7 @@ Friend Class tcmBaseService1
                 moError = tcmService1.getError(poException)
                 moResult.setErrorMessage(moError)
             Finally
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2627,9 +2586,8 @@ Friend Class tcmBaseService1
                                         Optional ParentAssemblyTemplateID As String = "", _
                                         Optional ParentAssemblyType As String = "") As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseAssemblyInstance As VelroLio.QuantityService.AssemblyResponse = Nothing
         Dim muAssemblyInstance As New tcmAssemblyInstance
         Dim moParentAssemblyTemplateID As String = Nothing
@@ -2668,10 +2626,10 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseAssemblyInstance = moWS.getAssemblyInstance(AssemblyTemplateID,
                                                                                       ReturnAssemblyTemplateTypeFromString(AssemblyType),
@@ -2680,11 +2638,10 @@ Friend Class tcmBaseService1
                                                                                       ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2708,7 +2665,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseAssemblyInstance = Nothing
                 muAssemblyInstance = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2726,9 +2683,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getCostGroupList(ProjectID As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseCostGroupList As VelroLio.QuantityService.CostGroupListResponse = Nothing
         Dim muCostGroupList As New tcmCostGroupList()
 
@@ -2743,19 +2699,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                 moResponseCostGroupList = moWS.getCostGroupList()
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2783,7 +2738,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseCostGroupList = Nothing
                 muCostGroupList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2799,9 +2754,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getGroupList(ProjectID As String, vElementFilter As Integer, vGroupCategory As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseGroupList As VelroLio.QuantityService.GroupListResponse = Nothing
         Dim muGroupList As New tcmGroupList()
 
@@ -2818,19 +2772,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                 moResponseGroupList = moWS.getGroupList(vGroupCategory, vElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2858,7 +2811,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseGroupList = Nothing
                 muGroupList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2875,9 +2828,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getLocationList(ProjectID As String, ElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseLocationList As VelroLio.QuantityService.LocationListResponse = Nothing
         Dim muLocationList As New tcmLocationList()
 
@@ -2892,19 +2844,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                 moResponseLocationList = moWS.getLocationList(ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -2932,7 +2883,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseLocationList = Nothing
                 muLocationList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -2949,25 +2900,24 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getLocationList2(ProjectID As String) As tcmResult
         Dim moLocationResponse As VelroLio.QuantityService.LocationList2Response = Nothing
-        Dim moResult As New tcmResult()
         Dim moLocationList As New tcmLocationList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moLocationResponse = moWS.getLocationList2()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moLocationResponse) Then
                                      If Not IsNothing(moLocationResponse.Locations) AndAlso moLocationResponse.Locations.Length > 0 Then
                                          If moLocationList.loadFromType(moLocationResponse.Locations) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moLocationList)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moLocationList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -2979,25 +2929,24 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getSpaceList(ProjectID As String, ElementFilter As Integer) As tcmResult
         Dim moSpaceResponse As VelroLio.QuantityService.SpaceListResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moSpaceList As New tcmSpaceList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moSpaceResponse = moWS.getSpaceList(ElementFilter)
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moSpaceResponse) Then
                                      If Not IsNothing(moSpaceResponse.Spaces) AndAlso moSpaceResponse.Spaces.Length > 0 Then
                                          If moSpaceList.loadFromType(moSpaceResponse.Spaces) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moSpaceList)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moSpaceList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -3009,15 +2958,14 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getScheduleTaskListByLocation(ProjectID As String) As tcmResult
         Dim moTaskListResponse As VelroLio.QuantityService.TaskListByLocationResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moTaskCompositeList As New tcmTaskCompositeList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moTaskListResponse = moWS.getScheduleTaskListByLocation()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moTaskListResponse) Then
                                      ' All three conditions are needed: the list, its inner array,
                                      ' and at least one element.
@@ -3027,13 +2975,13 @@ Friend Class tcmBaseService1
                                          ' The whole composite list is loaded, not only the inner
                                          ' array checked above.
                                          If moTaskCompositeList.loadFromType(moTaskListResponse.TaskCompositeList) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moTaskCompositeList)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moTaskCompositeList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -3044,22 +2992,20 @@ Friend Class tcmBaseService1
     ''' Date.MinValue counts as no answer and leaves the result unchanged.
     ''' </summary>
     Friend Function setScheduleTaskListByLocation(ProjectID As String, TaskCompositeList As tcmTaskCompositeList) As tcmResult
-        Dim moResult As New tcmResult()
-        Dim moReturnTaskCompositeList As New tcmTaskCompositeList()
         Dim mdReturnDate As Date
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      mdReturnDate = moWS.setScheduleTaskListByLocation(TaskCompositeList.loadToType())
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  ' Date.MinValue is the value a Date holds when nothing was
                                  ' assigned, so a call that never returned also ends here.
                                  If Not IsNothing(mdReturnDate) AndAlso Not mdReturnDate.Equals(Date.MinValue) Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                      ' The payload is the date as an XML date string, not a Date.
-                                     voExecuteWSCallvaliV.setPayload(ConvertDateToXMLString(mdReturnDate))
+                                     voResult.setPayload(ConvertDateToXMLString(mdReturnDate))
                                  End If
 
                              End Sub)
@@ -3070,14 +3016,14 @@ Friend Class tcmBaseService1
     ''' the result is OK unless an error was recorded.
     ''' </summary>
     Friend Function clearScheduleLock(ProjectId As String) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectId, "")
                                      moWS.clearScheduleLock()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
 
                              End Sub)
@@ -3089,25 +3035,24 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getScheduleLockList() As tcmResult
         Dim moResponse As VelroLio.QuantityService.ScheduleLockListResponse = Nothing
-        Dim moResult As New tcmResult()
-        Dim moTaskCompositeList As New tcmScheduleLockList()
+        Dim moScheduleLockList As New tcmScheduleLockList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                      moResponse = moWS.getScheduleLockList()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moResponse) Then
                                      If Not IsNothing(moResponse.ScheduleLocks) AndAlso moResponse.ScheduleLocks.Length > 0 Then
-                                         If moTaskCompositeList.loadFromType(moResponse.ScheduleLocks) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moTaskCompositeList)
+                                         If moScheduleLockList.loadFromType(moResponse.ScheduleLocks) Then
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moScheduleLockList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -3119,23 +3064,22 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getNrOfActiveProjects() As tcmResult
         Dim moResponse As VelroLio.QuantityService.getNrOfActiveProjectsResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moActiveProjects As New tcmActiveProjects()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                      moResponse = moWS.getNrOfActiveProjects()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moResponse) Then
                                      ' A Nothing response leaves the result as ExecuteWSCall set
                                      ' it.
                                      If moActiveProjects.loadFromType(moResponse) Then
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                         voExecuteWSCallvaliV.setPayload(moActiveProjects)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                         voResult.setPayload(moActiveProjects)
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                      End If
                                  End If
                              End Sub)
@@ -3146,21 +3090,20 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getProjectGroupList() As tcmResult
         Dim moResponse As VelroLio.QuantityService.ProjectGroupListResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moProjectGroupList As New tcmProjectGroupList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                      moResponse = moWS.getProjectGroupList()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moResponse) Then
                                      If moProjectGroupList.loadFromType(moResponse) Then
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                         voExecuteWSCallvaliV.setPayload(moProjectGroupList)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                         voResult.setPayload(moProjectGroupList)
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                      End If
                                  End If
                              End Sub)
@@ -3173,23 +3116,22 @@ Friend Class tcmBaseService1
     Friend Function getProjectTagNames(ProjectID As String,
                                        AssemblyType As String) As tcmResult
         Dim moResponse As VelroLio.QuantityService.ProjectTagNamesResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moProjectTagNames As New tcmProjectTagNames()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moResponse = moWS.getProjectTagNames(ReturnAssemblyTypeFromString(AssemblyType))
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  ' Both the response and its tag names must be present before
                                  ' loading.
                                  If Not IsNothing(moResponse) AndAlso Not IsNothing(moResponse.ProjectTagNames) Then
                                      If moProjectTagNames.loadFromType(moResponse.ProjectTagNames) Then
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                         voExecuteWSCallvaliV.setPayload(moProjectTagNames)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                         voResult.setPayload(moProjectTagNames)
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                      End If
                                  End If
                              End Sub)
@@ -3203,15 +3145,15 @@ Friend Class tcmBaseService1
     Friend Function addProjectTagNames(ProjectID As String,
                                        AssemblyType As String,
                                        ProjectTagNames As tcmProjectTagNames) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moWS.addProjectTagNames(ReturnAssemblyTypeFromString(AssemblyType), ProjectTagNames.loadToType())
 
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
                              End Sub)
 
@@ -3225,29 +3167,28 @@ Friend Class tcmBaseService1
                                Number As String,
                                Name As String) As tcmResult
         Dim moResponse As VelroLio.QuantityService.AddProjectResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moProject As New tcmProject2()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", "")
                                      moResponse = moWS.addProject(ProjectGroup, Number, Name)
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  ' An error recorded by ExecuteWSCall is kept and the response is
                                  ' not read.
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
                                      If Not IsNothing(moResponse) AndAlso Not IsNothing(moResponse.Project2) Then
                                          If moProject.loadFromType(moResponse.Project2) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moProject)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moProject)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
                                          ' A call that succeeded but returned no Project2 still
                                          ' counts as an error.
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                      End If
 
                                  End If
@@ -3261,15 +3202,15 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function deleteProjectTagNames(ProjectID As String,
                                           AssemblyType As String) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moWS.deleteProjectTagNames(ReturnAssemblyTypeFromString(AssemblyType))
 
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
                              End Sub)
 
@@ -3280,15 +3221,15 @@ Friend Class tcmBaseService1
     ''' result is OK unless an error was recorded.
     ''' </summary>
     Friend Function deleteProject(ProjectID As String) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moWS.deleteProject()
 
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
                              End Sub)
 
@@ -3299,15 +3240,15 @@ Friend Class tcmBaseService1
     ''' was recorded.
     ''' </summary>
     Friend Function deleteLocations(ProjectID As String) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moWS.deleteLocations()
 
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
                              End Sub)
 
@@ -3319,15 +3260,15 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function setProjectActive(ProjectID As String,
                                      IsActive As Boolean) As tcmResult
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moWS.setProjectActive(IsActive)
 
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
                              End Sub)
 
@@ -3340,15 +3281,15 @@ Friend Class tcmBaseService1
     Friend Function addLocationList(ProjectID As String,
                                     LocationList As tcmLocationList) As tcmResult
 
-        Return ExecuteWSCall(Sub(voWs)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moWS.addLocationList(LocationList.loadToType())
 
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
-                                 If voExecuteWSCallvaliV.ResultType <> tcmResult.tcmResultType.tcmResultError Then
-                                     voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                             Sub(voResult)
+                                 If voResult.ResultType <> tcmResult.tcmResultType.tcmResultError Then
+                                     voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                                  End If
                              End Sub)
 
@@ -3360,25 +3301,24 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getTaskTemplateLibraryList(ProjectID As String, TaskType As String) As tcmResult
         Dim moResponse As VelroLio.QuantityService.TaskTemplateLibraryListResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moTaskTemplateList As New tcmTaskTemplateList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moResponse = moWS.getTaskTemplateLibraryList(ReturnTaskTypeEnumFromString(TaskType))
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moResponse) Then
                                      If Not IsNothing(moResponse.TaskTemplates) AndAlso moResponse.TaskTemplates.Length > 0 Then
                                          If moTaskTemplateList.loadFromType(moResponse.TaskTemplates) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moTaskTemplateList)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moTaskTemplateList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -3389,25 +3329,24 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getScheduleResourceLibraryList(ProjectID As String) As tcmResult
         Dim moResponse As VelroLio.QuantityService.ScheduleResourceLibraryListResponse = Nothing
-        Dim moResult As New tcmResult()
         Dim moResourceList As New tcmResourceList()
 
-        Return ExecuteWSCall(Sub(voWsClient)
+        Return ExecuteWSCall(Sub(vUnused)
                                  Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, ProjectID, "")
                                      moResponse = moWS.getScheduleResourceLibraryList()
                                  End Using
                              End Sub,
-                             Sub(voExecuteWSCallvaliV)
+                             Sub(voResult)
                                  If Not IsNothing(moResponse) Then
                                      If Not IsNothing(moResponse.Resources) AndAlso moResponse.Resources.Length > 0 Then
                                          If moResourceList.loadFromType(moResponse.Resources) Then
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultOK)
-                                             voExecuteWSCallvaliV.setPayload(moResourceList)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
+                                             voResult.setPayload(moResourceList)
                                          Else
-                                             voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultError)
+                                             voResult.SetResultType(tcmResult.tcmResultType.tcmResultError)
                                          End If
                                      Else
-                                         voExecuteWSCallvaliV.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
+                                         voResult.SetResultType(tcmResult.tcmResultType.tcmResultEmpty)
                                      End If
                                  End If
                              End Sub)
@@ -3423,9 +3362,8 @@ Friend Class tcmBaseService1
     ''' </summary>
     Friend Function getSourceList(CalculationID As String) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseSourceList As VelroLio.QuantityService.SourceListResponse = Nothing
         Dim muSourceList As New tcmSourceList()
 
@@ -3440,19 +3378,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseSourceList = moWS.getSourceList()
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -3480,7 +3417,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseSourceList = Nothing
                 muSourceList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -3504,10 +3441,9 @@ Friend Class tcmBaseService1
                                             Optional ParentAssemblyTemplateID As String = "",
                                             Optional ParentAssemblyType As String = "") As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
-        Dim moResponseAssemblyInstance As VelroLio.QuantityService.AssemblyInstanceListResponse = Nothing
+        Dim moResponseAssemblyInstanceList As VelroLio.QuantityService.AssemblyInstanceListResponse = Nothing
         Dim muLocationList As New tcmLocationList()
         Dim moParentAssemblyTemplateID As String = Nothing
         Dim moParentAssemblyType As QuantityService.ParentAssemblyTypeEnum
@@ -3531,7 +3467,7 @@ Friend Class tcmBaseService1
 
                     ' The parent values are resolved once above, and the retry reuses them.
                     Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
-                        moResponseAssemblyInstance = moWS.getAssemblyInstanceList(AssemblyTemplateID,
+                        moResponseAssemblyInstanceList = moWS.getAssemblyInstanceList(AssemblyTemplateID,
                                                                                   ReturnAssemblyTemplateTypeFromString(AssemblyType),
                                                                                   moParentAssemblyTemplateID,
                                                                                   moParentAssemblyType,
@@ -3541,31 +3477,30 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
-                                moResponseAssemblyInstance = moWS.getAssemblyInstanceList(AssemblyTemplateID,
+                                moResponseAssemblyInstanceList = moWS.getAssemblyInstanceList(AssemblyTemplateID,
                                                                                           ReturnAssemblyTemplateTypeFromString(AssemblyType),
                                                                                           moParentAssemblyTemplateID,
                                                                                           moParentAssemblyType,
                                                                                           ElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
                 ' Only the Locations array is read from the response.
-                If Not IsNothing(moResponseAssemblyInstance) Then
-                    If Not IsNothing(moResponseAssemblyInstance.Locations) AndAlso _
-                        moResponseAssemblyInstance.Locations.Length > 0 Then
-                        If muLocationList.loadFromType(moResponseAssemblyInstance.Locations) Then
+                If Not IsNothing(moResponseAssemblyInstanceList) Then
+                    If Not IsNothing(moResponseAssemblyInstanceList.Locations) AndAlso _
+                        moResponseAssemblyInstanceList.Locations.Length > 0 Then
+                        If muLocationList.loadFromType(moResponseAssemblyInstanceList.Locations) Then
                             moResult.SetResultType(tcmResult.tcmResultType.tcmResultOK)
                             moResult.setPayload(muLocationList)
                         Else
@@ -3584,9 +3519,9 @@ Friend Class tcmBaseService1
                 moError = tcmService1.getError(poException)
                 moResult.setErrorMessage(moError)
             Finally
-                moResponseAssemblyInstance = Nothing
+                moResponseAssemblyInstanceList = Nothing
                 muLocationList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -3608,9 +3543,8 @@ Friend Class tcmBaseService1
                                              TemplateElementFilter As Integer, _
                                              InstanceElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseItemCompositeList As VelroLio.QuantityService.ChildItemQuantityListResponse = Nothing
         Dim muItemCompositeList As New tcmItemCompositeList()
 
@@ -3627,19 +3561,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseItemCompositeList = moWS.getChildItemQuantityList(ReturnChildItemAssemblyTemplateTypeFromString(AssemblyType), AssemblyTemplateID, Nothing, TemplateElementFilter, InstanceElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -3669,7 +3602,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseItemCompositeList = Nothing
                 muItemCompositeList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -3690,9 +3623,8 @@ Friend Class tcmBaseService1
                                 TemplateElementFilter As Integer, _
                                 InstanceElementFilter As Integer) As tcmResult
         Dim moResult As New tcmResult()
-        Dim moResultT2 As New tcmResult()
+        Dim moSessionResult As New tcmResult()
         Dim moError As New tcmErrorMessage
-        Dim moErrorT2 As tcmErrorMessage
         Dim moResponseItemCompositeList As VelroLio.QuantityService.ItemListResponse = Nothing
         Dim muItemCompositeList As New tcmItemCompositeList()
 
@@ -3707,19 +3639,18 @@ Friend Class tcmBaseService1
                 Catch muSoapEx As System.Web.Services.Protocols.SoapException
                     If moService1.IsSessionExpiredError(muSoapEx) Then
                         ' create a new session
-                        moResultT2 = createSession()
+                        moSessionResult = createSession()
 
                         ' if successful, repeat the method
-                        If moResultT2.ResultType = tcmResult.tcmResultType.tcmResultOK Then
+                        If moSessionResult.ResultType = tcmResult.tcmResultType.tcmResultOK Then
                             Using moWS As VelroLio.QuantityService.tcmXML = ReturnQuantityServiceReference(msSessionID, "", CalculationID)
                                 moResponseItemCompositeList = moWS.getItemList(LocationID, TemplateElementFilter, InstanceElementFilter)
                             End Using
                         Else
-                            moResult.setErrorMessage(moResultT2.ErrorMessage)
+                            moResult.setErrorMessage(moSessionResult.ErrorMessage)
                         End If
                     Else
-                        moErrorT2 = tcmService1.getSOAPError(muSoapEx)
-                        moResult.setErrorMessage(moErrorT2)
+                        moResult.setErrorMessage(tcmService1.getSOAPError(muSoapEx))
                     End If
                 End Try
 
@@ -3749,7 +3680,7 @@ Friend Class tcmBaseService1
             Finally
                 moResponseItemCompositeList = Nothing
                 muItemCompositeList = Nothing
-                moResultT2 = Nothing
+                moSessionResult = Nothing
             End Try
         Else
             moError = getError_NoSession()
@@ -3770,7 +3701,7 @@ Friend Class tcmBaseService1
     ''' current user's network credentials, and port, user and password are then not used. Otherwise
     ''' an explicit proxy at the given address and port is built.
     ''' </summary>
-    Friend Shared Sub SetProxyToWSRererence(voWS As System.Web.Services.Protocols.SoapHttpClientProtocol,
+    Friend Shared Sub SetProxyToWSReference(voWS As System.Web.Services.Protocols.SoapHttpClientProtocol,
                                             vUseSystemProxy As Boolean,
                                             vAddress As String,
                                             vPort As Integer,
@@ -3795,9 +3726,7 @@ Friend Class tcmBaseService1
                 moProxyReference.Credentials = System.Net.CredentialCache.DefaultNetworkCredentials
             Else
                 ' Explicit credentials take no domain; the user name is passed as supplied.
-                Dim moCredential As New System.Net.NetworkCredential(vUsername, vPassword)
-                moProxyReference.Credentials = moCredential
-                moCredential = Nothing
+                moProxyReference.Credentials = New System.Net.NetworkCredential(vUsername, vPassword)
             End If
 
 
