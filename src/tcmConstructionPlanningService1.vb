@@ -22,7 +22,6 @@ Public Class tcmConstructionPlanningService1
     Public Function getScheduleTaskListByLocation(ProjectID As String) As tcmResult
 
         Dim loResult As tcmResult = Nothing
-        Dim loSoftwareVersion As New tcmServerVersion(1, 0, 35)
 
         If Me.CheckServerVersion_1_0_35(loResult) Then
             loResult = Me.moBaseService.getScheduleTaskListByLocation(ProjectID)
@@ -34,7 +33,6 @@ Public Class tcmConstructionPlanningService1
     Public Function clearScheduleLock(ProjectID As String) As tcmResult
 
         Dim loResult As tcmResult = Nothing
-        Dim loSoftwareVersion As New tcmServerVersion(1, 0, 35)
 
         If Me.CheckServerVersion_1_0_35(loResult) Then
             loResult = Me.moBaseService.clearScheduleLock(ProjectID)
@@ -46,7 +44,6 @@ Public Class tcmConstructionPlanningService1
     Public Function getScheduleLockList() As tcmResult
 
         Dim loResult As tcmResult = Nothing
-        Dim loSoftwareVersion As New tcmServerVersion(1, 0, 35)
 
         If Me.CheckServerVersion_1_0_35(loResult) Then
             loResult = Me.moBaseService.getScheduleLockList()
@@ -58,7 +55,6 @@ Public Class tcmConstructionPlanningService1
     Public Function getTaskTemplateLibraryList(ProjectID As String, TaskType As String) As tcmResult
 
         Dim loResult As tcmResult = Nothing
-        Dim loSoftwareVersion As New tcmServerVersion(1, 0, 35)
 
         If Me.CheckServerVersion_1_0_35(loResult) Then
             loResult = Me.moBaseService.getTaskTemplateLibraryList(ProjectID, TaskType)
@@ -70,7 +66,6 @@ Public Class tcmConstructionPlanningService1
     Public Function getScheduleResourceLibraryList(ProjectID As String) As tcmResult
 
         Dim loResult As tcmResult = Nothing
-        Dim loSoftwareVersion As New tcmServerVersion(1, 0, 35)
 
         If Me.CheckServerVersion_1_0_35(loResult) Then
             loResult = Me.moBaseService.getScheduleResourceLibraryList(ProjectID)
@@ -82,7 +77,6 @@ Public Class tcmConstructionPlanningService1
     Public Function setScheduleTaskListByLocation(ProjectID As String, TaskCompositeList As tcmTaskCompositeList) As tcmResult
 
         Dim loResult As tcmResult = Nothing
-        Dim loSoftwareVersion As New tcmServerVersion(1, 0, 35)
 
         If Me.CheckServerVersion_1_0_35(loResult) Then
             loResult = Me.moBaseService.setScheduleTaskListByLocation(ProjectID, TaskCompositeList)

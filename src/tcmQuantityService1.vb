@@ -36,9 +36,9 @@ Public Class tcmQuantityService1
     End Function
 
     ''' <summary>
-    ''' This sends the same request as getChildAssemblyQuantityList, but only when the server
-    ''' reports at least 1.0.19. On an older server nothing is sent and the result carries the
-    ''' version error.
+    ''' Like getChildAssemblyQuantityList, but it asks for the DSG items too and is sent only when
+    ''' the server reports at least 1.0.19. On an older server nothing is sent and the result
+    ''' carries the version error.
     ''' </summary>
     Public Function getChildAssemblyQuantityList2(ByVal CalculationID As String, ByVal ParentAssemblyTemplateType As String, ByVal ParentAssemblyTemplateID As String, ByVal Description As Boolean) As tcmResult
         Dim voResult As New tcmResult
@@ -48,12 +48,10 @@ Public Class tcmQuantityService1
         If tcmBaseService1.CheckVersions(voRequiredServerVersion, proCurrentVersion) = True Then
             Dim lExpansionOption As Integer
             If Description = True Then
-                ' These expansion values are plain literals passed through unchanged.
-                ' getChildAssemblyQuantityTemplateList2 uses the same pair, so keep the two in
-                ' step.
-                lExpansionOption = 143
+                ' getChildAssemblyQuantityTemplateList2 uses the same pair.
+                lExpansionOption = AssemblyExpansionOption.TemplateWithinNameWithinCostInstanceGeoDetailWithinAltWithinDSGItem
             Else
-                lExpansionOption = 135
+                lExpansionOption = AssemblyExpansionOption.TemplateWithinCostInstanceGeoDetailWithinAltWithinDSGItem
             End If
             Dim lDetailOption As Integer = 1
 
@@ -310,7 +308,7 @@ Public Class tcmQuantityService1
     End Function
 
     ''' <summary>
-    ''' This needs server 1.0.19. It uses the same literal expansion pair as
+    ''' This needs server 1.0.19. It uses the same expansion pair as
     ''' getChildAssemblyQuantityList2.
     ''' </summary>
     Public Function getChildAssemblyQuantityTemplateList2(ByVal CalculationID As String, ByVal ParentAssemblyTemplateType As String, ByVal ParentAssemblyTemplateID As String, ByVal Description As Boolean) As tcmResult
@@ -321,9 +319,9 @@ Public Class tcmQuantityService1
         If tcmBaseService1.CheckVersions(voRequiredServerVersion, proCurrentVersion) = True Then
             Dim lExpansionOption As Integer
             If Description = True Then
-                lExpansionOption = 143
+                lExpansionOption = AssemblyExpansionOption.TemplateWithinNameWithinCostInstanceGeoDetailWithinAltWithinDSGItem
             Else
-                lExpansionOption = 135
+                lExpansionOption = AssemblyExpansionOption.TemplateWithinCostInstanceGeoDetailWithinAltWithinDSGItem
             End If
 
             voResult = moBaseService.getChildAssemblyQuantityTemplateList(CalculationID, ParentAssemblyTemplateType, ParentAssemblyTemplateID, lExpansionOption)

@@ -20,7 +20,7 @@ Friend Class tcmService1
             ' Both sides are upper-cased, so the node name is matched without regard to case.
             If 0 = StrComp(UCase(voException.Detail.ChildNodes(i).Name), UCase("ExceptionInfo")) Then
                 'We are here so we are in the arena of custom web service errors from VelroLio web services
-                Dim myServiceError As String = CStr(voException.Detail.ChildNodes(i).Attributes("Code").Value)
+                Dim myServiceError As String = voException.Detail.ChildNodes(i).Attributes("Code").Value
                 If (myServiceError = MY_DETAILERR_SESSIONEXPIRED) OrElse (myServiceError = MY_DETAILERR_INVALIDSESSION) Then
                     lSessionExpired = True
                 End If
@@ -41,14 +41,14 @@ Friend Class tcmService1
     Friend Shared Function getError(ByVal voException As Exception) As tcmErrorMessage
         Dim lError As tcmErrorMessage = New tcmErrorMessage()
         lError.populate("-99999", voException.Source, voException.Message, Nothing)
-        clsBWriteLog.WriteToLog(Now & vbTab & "Error: " & voException.Message.ToString)
+        clsBWriteLog.WriteToLog(Now & vbTab & "Error: " & voException.Message)
         Return lError
     End Function
 
     Friend Shared Function getSOAPError(ByVal voException As System.Web.Services.Protocols.SoapException) As tcmErrorMessage
         Dim lError As New tcmErrorMessage
         lError.populate(voException.Code.ToString, voException.Actor, voException.Message, voException.Detail)
-        clsBWriteLog.WriteToLog(Now & vbTab & "Soaperror: " & voException.Message.ToString)
+        clsBWriteLog.WriteToLog(Now & vbTab & "Soaperror: " & voException.Message)
         Return lError
     End Function
 #End Region

@@ -236,7 +236,7 @@ Public Class tcmSession1
     End Sub
 
     Public Function login(ByVal ServerURL As String, ByVal UserName As String, ByVal Password As String) As tcmResult
-        Dim lo As tcmResult
+        Dim loResultVersion As tcmResult
         Dim loResultSession As tcmResult
         Dim loSessionID As tcmSessionID
 
@@ -254,7 +254,7 @@ Public Class tcmSession1
 
         proUserCredentials.InitializeUserCredentials(UserName, Password)
         moBaseService.setUserCredentials(proUserCredentials)
-        lo = getVersion(ServerURL)
+        loResultVersion = getVersion(ServerURL)
         'use this service later on to check on version dependencies...
         loResultSession = moBaseService.createSession()
 
@@ -265,8 +265,8 @@ Public Class tcmSession1
             moiLinkService.setUserCredentials(proUserCredentials)
             _ConstructionPlanningService.setUserCredentials(proUserCredentials)
 
-            If (lo.ResultType = tcmResult.tcmResultType.tcmResultOK) Then 'Version opvragen
-                proCurrentVersion = CType(lo.Payload, tcmServerVersion) 'Versie opslaan
+            If (loResultVersion.ResultType = tcmResult.tcmResultType.tcmResultOK) Then 'Version opvragen
+                proCurrentVersion = CType(loResultVersion.Payload, tcmServerVersion) 'Versie opslaan
             End If
 
             loSessionID = CType(loResultSession.Payload, tcmSessionID)
@@ -292,7 +292,7 @@ Public Class tcmSession1
 
         login = loResultSession
 
-        lo = Nothing
+        loResultVersion = Nothing
     End Function
 
     Public Function logout() As tcmResult
@@ -493,12 +493,9 @@ Public Class tcmSession1
         Dim loError As New tcmErrorMessage
         'Check Version Requirements here
         Dim loVersion As New tcmServerVersion(1, 0, 42)
-        Dim levDeleteType As Integer
-
-        levDeleteType = 3
 
         If (tcmBaseService1.CheckVersions(loVersion, proCurrentVersion)) Then
-            getSpaceList = moBaseService.getSpaceList(ProjectID, levDeleteType)
+            getSpaceList = moBaseService.getSpaceList(ProjectID, LocationDetailOption.DetailsWithDescription)
         Else
             loError = moBaseService.getError_InvalidServerVersion(loVersion, proCurrentVersion)
             loResult.setErrorMessage(loError)

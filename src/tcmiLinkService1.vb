@@ -18,16 +18,16 @@ Public Class tcmiLinkService1
 
     Public Function getAssemblyQuantityTemplateList(CalculationID As String, AssemblyTemplateType As String, Description As Boolean) As tcmResult
 
-        Dim liProjection As Integer
+        Dim liExpansionOption As Integer
 
-        ' The service gets projection 15 when descriptions are requested and 7 when they are not.
+        ' The service gets names and descriptions only when they are requested.
         If Description Then
-            liProjection = 15
+            liExpansionOption = AssemblyExpansionOption.TemplateWithinNameWithinCostInstanceGeoDetailWithinAlt
         Else
-            liProjection = 7
+            liExpansionOption = AssemblyExpansionOption.TemplateWithinCostInstanceGeoDetailWithinAlt
         End If
 
-        Return Me.moBaseService.getAssemblyQuantityTemplateList(CalculationID, AssemblyTemplateType, liProjection)
+        Return Me.moBaseService.getAssemblyQuantityTemplateList(CalculationID, AssemblyTemplateType, liExpansionOption)
 
     End Function
 
