@@ -319,14 +319,11 @@ Public Class tcmResourceHoursList
     ''' </summary>
     Friend Function loadToType() As QuantityService.ResourceHours()
         Dim Results As New List(Of QuantityService.ResourceHours)
-        Dim item As QuantityService.ResourceHours
 
         ' Each entry is cast to tcmResourceHours. This holds because only loadFromType adds to
         ' _Items, and it adds only that type.
         For Each oResourceHours As tcmResourceHours In _Items
-            item = oResourceHours.loadToType
-            Results.Add(item)
-            item = Nothing
+            Results.Add(oResourceHours.loadToType)
         Next
         Return Results.ToArray()
 
@@ -401,12 +398,9 @@ Public Class tcmResourceList
 
     Friend Function loadToType() As QuantityService.Resource()
         Dim Results As New List(Of QuantityService.Resource)
-        Dim item As QuantityService.Resource
 
         For Each oResource As tcmResource In _Items
-            item = oResource.loadToType
-            Results.Add(item)
-            item = Nothing
+            Results.Add(oResource.loadToType)
         Next
         Return Results.ToArray()
 
@@ -666,7 +660,6 @@ Public Class tcmSpaceList
 #Region " loadToType "
     Friend Function loadToType() As QuantityService.SpaceIdentification()
         Dim Result() As QuantityService.SpaceIdentification
-        Dim Results As QuantityService.SpaceIdentification
         ' i starts at -1 and is raised before each store, so the first space lands at index 0. For
         ' example, 3 spaces give ReDim Result(2) and fill indexes 0, 1 and 2. An empty list gives
         ' ReDim Result(-1), which is a zero-length array rather than Nothing.
@@ -675,9 +668,7 @@ Public Class tcmSpaceList
         ReDim Result(prcSpaces.Count - 1)
         For Each oSpace As tcmSpaceIdentification In prcSpaces
             i = i + 1
-            Results = oSpace.loadToType
-            Result(i) = Results
-            Results = Nothing
+            Result(i) = oSpace.loadToType
         Next
         Return Result
 
@@ -831,12 +822,9 @@ Public Class tcmTaskAssemblyCompositeList
     ''' </summary>
     Friend Function loadToType() As QuantityService.TaskAssemblyComposite()
         Dim Results As New List(Of QuantityService.TaskAssemblyComposite)
-        Dim item As QuantityService.TaskAssemblyComposite
 
         For Each oTaskAssemblyComposite As tcmTaskAssemblyComposite In _Items
-            item = oTaskAssemblyComposite.loadToType
-            Results.Add(item)
-            item = Nothing
+            Results.Add(oTaskAssemblyComposite.loadToType)
         Next
 
         Return Results.ToArray()

@@ -132,9 +132,7 @@ End Class
         ' an empty array, not Nothing.
         Dim oTaskCompositeColl As New List(Of TaskComposite)
         For Each otTaskComposite As tcmTaskComposite In _Items
-            Dim voTaskComposite As TaskComposite = otTaskComposite.loadToType
-            oTaskCompositeColl.Add(voTaskComposite)
-            voTaskComposite = Nothing
+            oTaskCompositeColl.Add(otTaskComposite.loadToType)
         Next
         voTaskCompositeList.TaskComposites = oTaskCompositeColl.ToArray
 
@@ -482,9 +480,7 @@ End Class
     Friend Function loadToType() As TaskLocation()
         Dim voTaskLocationColl As New List(Of TaskLocation)
         For Each otTaskLocation As tcmTaskLocation In _Items
-            Dim voTaskLocation As TaskLocation = otTaskLocation.loadToType
-            voTaskLocationColl.Add(voTaskLocation)
-            voTaskLocation = Nothing
+            voTaskLocationColl.Add(otTaskLocation.loadToType)
         Next
         ' An empty list gives an empty array, not Nothing.
         Return voTaskLocationColl.ToArray
@@ -684,7 +680,7 @@ End Class
     End Function
 
     ''' <summary>
-    ''' voTemplates must not be Nothing, since For Each over a null array throws. Templates are
+    ''' voTaskTemplates must not be Nothing, since For Each over a null array throws. Templates are
     ''' appended, so loading twice gives each one twice.
     ''' </summary>
     Friend Function loadFromType(ByVal voTaskTemplates() As TaskTemplate) As Boolean

@@ -121,14 +121,10 @@ ClassInterface(ClassInterfaceType.AutoDual)> Public Class tcmComplexCostItemTmpl
         ' Sized to Count - 1 because ReDim takes the upper bound, not the length. With 3 templates
         ' the array runs 0 to 2, and with none ReDim(-1) gives an empty array rather than Nothing.
         ReDim voTemplateList(prcComplexCostItemTemplates.Count - 1)
-        Dim voTemplate As QuantityService.ComplexCostItemTemplate
 
         For Each otcmTemplate As tcmComplexCostItemTemplate In prcComplexCostItemTemplates
             intIndex += 1
-            voTemplate = otcmTemplate.loadToType()
-            voTemplateList(intIndex) = voTemplate
-            ' This clears only the local reference; the array slot keeps the object.
-            voTemplate = Nothing
+            voTemplateList(intIndex) = otcmTemplate.loadToType()
         Next
 
         Return voTemplateList
@@ -328,12 +324,12 @@ ClassInterface(ClassInterfaceType.AutoDual)> Public Class tcmCostGroupList : Imp
     ''' </summary>
     Friend Function loadFromType(ByVal voCostGroups() As QuantityService.CostGroup) As Boolean
         Dim blnSuccess As Boolean = True
-        Dim vpcCostGroup As tcmCostGroup
+        Dim otcmCostGroup As tcmCostGroup
 
-        For Each vpvoCostGroup As QuantityService.CostGroup In voCostGroups
-            vpcCostGroup = New tcmCostGroup
-            vpcCostGroup.loadFromType(vpvoCostGroup)
-            prcCostGroups.Add(vpcCostGroup)
+        For Each voCostGroup As QuantityService.CostGroup In voCostGroups
+            otcmCostGroup = New tcmCostGroup
+            otcmCostGroup.loadFromType(voCostGroup)
+            prcCostGroups.Add(otcmCostGroup)
         Next
 
         Return blnSuccess

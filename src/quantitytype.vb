@@ -210,12 +210,12 @@ Public Class tcmCalculation
         Dim voCalculation As QuantityService.Calculation
         voCalculation = New QuantityService.Calculation()
 
-        Dim vnCalculationID As Int32
+        Dim liCalculationID As Int32
         ' ID holds the text of the service ID. "42" becomes 42. An empty ID, or a value outside
         ' the Int32 range such as "3000000000", fails to parse and leaves voCalculation.ID at its
         ' default.
-        If Int32.TryParse(ID, vnCalculationID) Then
-            voCalculation.ID = CType(vnCalculationID, Integer)
+        If Int32.TryParse(ID, liCalculationID) Then
+            voCalculation.ID = liCalculationID
         End If
         voCalculation.Code = Code
         voCalculation.Name = Name
@@ -264,10 +264,10 @@ Public Class tcmCalculationList
         ' which may be empty. Each call appends, so loading twice into the same list keeps the
         ' earlier entries and adds the new ones after them.
         For Each loCalculation As QuantityService.Calculation In voCalculationList
-            Dim tcmCalculation As New tcmCalculation
+            Dim otcmCalculation As New tcmCalculation
 
-            tcmCalculation.loadFromType(loCalculation)
-            prcCalculations.Add(tcmCalculation)
+            otcmCalculation.loadFromType(loCalculation)
+            prcCalculations.Add(otcmCalculation)
         Next
 
         Return vbReturnValue
@@ -373,10 +373,10 @@ Public Class tcmExternalDataList
         Dim vbReturnValue As Boolean = True
 
         For Each loExternalData As QuantityService.ExternalData In voExternalDataList
-            Dim tcmExternalData As New tcmExternalData
+            Dim otcmExternalData As New tcmExternalData
 
-            tcmExternalData.loadFromType(loExternalData)
-            prcExternalDataList.Add(tcmExternalData)
+            otcmExternalData.loadFromType(loExternalData)
+            prcExternalDataList.Add(otcmExternalData)
         Next
 
         Return vbReturnValue
@@ -486,11 +486,11 @@ Public Class tcmGroupList
     Friend Function loadFromType(ByVal voGroups As QuantityService.Group()) As Boolean
         Dim vbReturnValue As Boolean = True
 
-        For Each oGroup As QuantityService.Group In voGroups
-            Dim tcmGroup As New tcmGroup
+        For Each loGroup As QuantityService.Group In voGroups
+            Dim otcmGroup As New tcmGroup
 
-            tcmGroup.loadFromType(oGroup)
-            prcGroups.Add(tcmGroup)
+            otcmGroup.loadFromType(loGroup)
+            prcGroups.Add(otcmGroup)
         Next
 
         Return vbReturnValue
@@ -809,10 +809,10 @@ Public Class tcmItemTemplateList
         Dim vbReturnValue As Boolean = True
 
         For Each loItemTemplate As QuantityService.ItemTemplate In voItemTemplates
-            Dim tcmItem As New tcmItemTemplate
+            Dim otcmItemTemplate As New tcmItemTemplate
 
-            tcmItem.loadFromType(loItemTemplate)
-            prcItemTemplates.Add(tcmItem)
+            otcmItemTemplate.loadFromType(loItemTemplate)
+            prcItemTemplates.Add(otcmItemTemplate)
         Next
 
         Return vbReturnValue

@@ -41,10 +41,10 @@ Public Class tcmAssemblyInstanceList
     Friend Function loadFromType(ByVal voAssemblyInstances() As AssemblyInstance) As Boolean
 
         Dim loRet As Boolean = True
-        Dim clsAssInsts As AssemblyInstance
-        For Each clsAssInsts In voAssemblyInstances
+        Dim clsAssInst As AssemblyInstance
+        For Each clsAssInst In voAssemblyInstances
             Dim loAssInst As New tcmAssemblyInstance
-            loAssInst.loadFromType(clsAssInsts)
+            loAssInst.loadFromType(clsAssInst)
             Me.prcAssemblyInstances.Add(loAssInst)
         Next
 
@@ -59,15 +59,12 @@ Public Class tcmAssemblyInstanceList
     Friend Function loadToType() As AssemblyInstance()
 
         Dim i As Integer = -1
-        Dim loAssInst As New AssemblyInstance
         Dim loRet(prcAssemblyInstances.Count - 1) As AssemblyInstance
 
-        For Each clsAssJnst As tcmAssemblyInstance In prcAssemblyInstances
+        For Each clsAssInst As tcmAssemblyInstance In prcAssemblyInstances
             ' i starts at -1 and is raised before use, so the first instance goes to slot 0.
             i = i + 1
-            loAssInst = clsAssJnst.loadToType
-            loRet(i) = loAssInst
-            loAssInst = Nothing
+            loRet(i) = clsAssInst.loadToType
         Next
 
         Return loRet

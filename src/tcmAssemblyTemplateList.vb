@@ -33,11 +33,11 @@ Public Class tcmAssemblyTemplateList
 
         Dim loRet As Boolean = True
 
-        Dim clsAsbInst As AssemblyTemplate
-        For Each clsAsbInst In voAssemblyTemplates
-            Dim loAsbInst As New tcmAssemblyTemplate
-            loAsbInst.loadFromType(clsAsbInst)
-            Me.prcAssemblyTemplates.Add(loAsbInst)
+        Dim clsAssTmplt As AssemblyTemplate
+        For Each clsAssTmplt In voAssemblyTemplates
+            Dim loAssTmplt As New tcmAssemblyTemplate
+            loAssTmplt.loadFromType(clsAssTmplt)
+            Me.prcAssemblyTemplates.Add(loAssTmplt)
         Next
 
         Return loRet

@@ -70,9 +70,6 @@ Public Class tcmErrorMessage
 
     Public Sub Raise()
 
-        Dim liValue As Integer
-        Integer.TryParse(Me.msErrorNumber, liValue)
-
         ' Err.Raise takes an Integer number, so the stored string is converted here. A Number that
         ' is not numeric fails with a cast error instead of raising this error.
         Err.Raise(Me.msErrorNumber, Me.msErrorSource, Me.msErrorDescription)

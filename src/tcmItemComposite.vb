@@ -71,10 +71,7 @@ Public Class tcmItemCompositeList
     End Property
 
     Public Function Count() As Integer
-        Dim RetValue As Integer
-
-        RetValue = prcItemComposites.Count
-        Return RetValue
+        Return prcItemComposites.Count
     End Function
 
     Public Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
@@ -87,13 +84,13 @@ Public Class tcmItemCompositeList
     ''' </summary>
     Friend Function loadFromType(ByVal voItemComposites() As QuantityService.ItemComposite) As Boolean
 
-        Dim loPrjItmCmp As tcmItemComposite
+        Dim loItmCmp As tcmItemComposite
         Dim RetValue As Boolean = True
 
-        For Each oPrjItmCmp As QuantityService.ItemComposite In voItemComposites
-            loPrjItmCmp = New tcmItemComposite
-            loPrjItmCmp.loadFromType(oPrjItmCmp)
-            prcItemComposites.Add(loPrjItmCmp)
+        For Each oItmCmp As QuantityService.ItemComposite In voItemComposites
+            loItmCmp = New tcmItemComposite
+            loItmCmp.loadFromType(oItmCmp)
+            prcItemComposites.Add(loItmCmp)
         Next
 
         Return RetValue

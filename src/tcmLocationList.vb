@@ -52,13 +52,10 @@ Public Class tcmLocationList
         ' locations give ReDim (2), filled at 0, 1 and 2. An empty list gives a zero-length array.
         Dim liIndex As Integer = -1
         Dim loRet(prcLocations.Count - 1) As Location
-        Dim oType As Location
 
         For Each poLocation As tcmLocation In prcLocations
             liIndex = liIndex + 1
-            oType = poLocation.loadToType
-            loRet(liIndex) = oType
-            oType = Nothing
+            loRet(liIndex) = poLocation.loadToType
         Next
         Return loRet
     End Function

@@ -91,11 +91,7 @@ Public Class tcmProjectGroupList
     End Property
 
     Public Function Count() As Integer
-        Dim RetValue As Integer
-
-        RetValue = _Items.Count()
-
-        Return RetValue
+        Return _Items.Count()
     End Function
 
     Public Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator

@@ -24,10 +24,7 @@ Public Class tcmProjectList2
     End Property
 
     Public Function Count() As Integer
-        Dim RetValue As Integer
-
-        RetValue = prcProjects.Count
-        Return RetValue
+        Return prcProjects.Count
     End Function
 
     Public Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator

@@ -58,10 +58,7 @@ Public Class tcmStatusList
     End Property
 
     Public Function Count() As Integer
-        Dim RetValue As Integer
-
-        RetValue = prcStatus.Count
-        Return RetValue
+        Return prcStatus.Count
     End Function
 
     Public Function GetEnumerator() As System.Collections.IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
