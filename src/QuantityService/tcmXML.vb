@@ -237,32 +237,6 @@ Namespace QuantityService
             End Set
         End Property
         
-        Public Event createSessionWithCredentialsCompleted As createSessionWithCredentialsCompletedEventHandler
-        
-        Public Event createSessionCompleted As createSessionCompletedEventHandler
-        
-        Public Event killSessionCompleted As killSessionCompletedEventHandler
-        
-        Public Event getVersionCompleted As getVersionCompletedEventHandler
-        
-        Public Event getProjectListCompleted As getProjectListCompletedEventHandler
-        
-        Public Event getProjectList2Completed As getProjectList2CompletedEventHandler
-        
-        Public Event getProjectList3Completed As getProjectList3CompletedEventHandler
-        
-        Public Event getProjectUnitsCompleted As getProjectUnitsCompletedEventHandler
-        
-        Public Event getProjectCalculationListCompleted As getProjectCalculationListCompletedEventHandler
-        
-        Public Event getCostGroupListCompleted As getCostGroupListCompletedEventHandler
-        
-        Public Event getLocationListCompleted As getLocationListCompletedEventHandler
-        
-        Public Event getLocationList2Completed As getLocationList2CompletedEventHandler
-        
-        Public Event getSpaceListCompleted As getSpaceListCompletedEventHandler
-        
     End Class
     
 End Namespace

@@ -8,12 +8,75 @@ Namespace QuantityService
     Partial Public Class tcmXML
         Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
         
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.altalin.com/Schemas/tcmXML_1.0/createSessionWithCredentials", RequestNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", ResponseNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>
+        Public Function createSessionWithCredentials() As <System.Xml.Serialization.XmlElementAttribute("createSessionResult", IsNullable:=True)> CreateSessionResponse
+            ' The empty array means the request carries no parameters. The string must match this
+            ' method's name, because Invoke reads the SOAP attributes from the method with that name.
+            Dim results() As Object = Me.Invoke("createSessionWithCredentials", New Object(-1) {})
+            ' Element 0 holds the unwrapped return value; the response element is nillable, so this
+            ' can be Nothing.
+            Return CType(results(0), CreateSessionResponse)
+        End Function
+        
+        '''<remarks/>
+        Public Overloads Sub createSessionWithCredentialsAsync()
+            ' Passing Nothing leaves the caller no way to tell concurrent calls apart in the
+            ' completion event.
+            Me.createSessionWithCredentialsAsync(Nothing)
+        End Sub
+        
+        '''<remarks/>
+        Public Overloads Sub createSessionWithCredentialsAsync(ByVal userState As Object)
+            ' The delegate is created only once, so repeated async calls do not allocate a new one.
+            If (Me.createSessionWithCredentialsOperationCompleted Is Nothing) Then
+                Me.createSessionWithCredentialsOperationCompleted = AddressOf Me.OncreateSessionWithCredentialsOperationCompleted
+            End If
+            ' The callback is posted through the context captured at call time, so handlers run on the
+            ' caller's thread when a UI context exists. userState comes back unchanged in the event
+            ' args.
+            Me.InvokeAsync("createSessionWithCredentials", New Object(-1) {}, Me.createSessionWithCredentialsOperationCompleted, userState)
+        End Sub
+        
+        Private Sub OncreateSessionWithCredentialsOperationCompleted(ByVal arg As Object)
+            ' This is the event's hidden backing field; it is Nothing when no handler is attached, and
+            ' then the result is dropped.
+            If (Not (Me.createSessionWithCredentialsCompletedEvent) Is Nothing) Then
+                Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg, System.Web.Services.Protocols.InvokeCompletedEventArgs)
+                ' Error and Cancelled are handed to the handler rather than thrown, so an async
+                ' failure shows up only there.
+                RaiseEvent createSessionWithCredentialsCompleted(Me, New createSessionWithCredentialsCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+            End If
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.altalin.com/Schemas/tcmXML_1.0/createSession", RequestNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", ResponseNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>
+        Public Function createSession(ByVal UserName As String, ByVal Password As String) As <System.Xml.Serialization.XmlElementAttribute(IsNullable:=True)> CreateSessionResponse
+            ' Values are matched to the SOAP parameters by position, so UserName must stay before
+            ' Password.
+            Dim results() As Object = Me.Invoke("createSession", New Object() {UserName, Password})
+            Return CType(results(0), CreateSessionResponse)
+        End Function
+        
+        '''<remarks/>
+        Public Overloads Sub createSessionAsync(ByVal UserName As String, ByVal Password As String)
+            Me.createSessionAsync(UserName, Password, Nothing)
+        End Sub
+        
+        '''<remarks/>
+        Public Overloads Sub createSessionAsync(ByVal UserName As String, ByVal Password As String, ByVal userState As Object)
+            If (Me.createSessionOperationCompleted Is Nothing) Then
+                Me.createSessionOperationCompleted = AddressOf Me.OncreateSessionOperationCompleted
+            End If
+            Me.InvokeAsync("createSession", New Object() {UserName, Password}, Me.createSessionOperationCompleted, userState)
+        End Sub
+        
         ''' <summary>
         ''' Runs when an asynchronous createSession call finishes. InvokeAsync posts it through the
         ''' AsyncOperation made for that call, so handlers run on the synchronization context that
         ''' was current when the call started, such as a UI thread.
         ''' </summary>
-        Private Overloads Sub OncreateSessionOperationCompleted(ByVal arg As Object)
+        Private Sub OncreateSessionOperationCompleted(ByVal arg As Object)
             ' createSessionCompletedEvent is the hidden delegate field Visual Basic keeps behind
             ' the createSessionCompleted event. With no handler attached, the result or error of
             ' the call is dropped without any notice.
@@ -69,7 +132,7 @@ Namespace QuantityService
             Me.InvokeAsync("killSession", New Object() {SessionID}, Me.killSessionOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OnkillSessionOperationCompleted(ByVal arg As Object)
+        Private Sub OnkillSessionOperationCompleted(ByVal arg As Object)
             If (Not (Me.killSessionCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 ' killSession returns nothing. Its event therefore carries plain
@@ -108,7 +171,7 @@ Namespace QuantityService
             Me.InvokeAsync("getVersion", New Object(-1) {}, Me.getVersionOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetVersionOperationCompleted(ByVal arg As Object)
+        Private Sub OngetVersionOperationCompleted(ByVal arg As Object)
             ' As with every handler here, a completion that finds no subscribers is discarded.
             If (Not (Me.getVersionCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
@@ -143,7 +206,7 @@ Namespace QuantityService
             Me.InvokeAsync("getProjectList", New Object() {WithDetails, ElementFilter}, Me.getProjectListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetProjectListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetProjectListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getProjectListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getProjectListCompleted(Me, New getProjectListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -172,7 +235,7 @@ Namespace QuantityService
             Me.InvokeAsync("getProjectList2", New Object() {WithDetails, ElementFilter, ActiveProjectsOnly}, Me.getProjectList2OperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetProjectList2OperationCompleted(ByVal arg As Object)
+        Private Sub OngetProjectList2OperationCompleted(ByVal arg As Object)
             If (Not (Me.getProjectList2CompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getProjectList2Completed(Me, New getProjectList2CompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -205,7 +268,7 @@ Namespace QuantityService
             Me.InvokeAsync("getProjectList3", New Object() {WithDetails, ActiveProjectsOnly, Status}, Me.getProjectList3OperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetProjectList3OperationCompleted(ByVal arg As Object)
+        Private Sub OngetProjectList3OperationCompleted(ByVal arg As Object)
             If (Not (Me.getProjectList3CompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getProjectList3Completed(Me, New getProjectList3CompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -232,7 +295,7 @@ Namespace QuantityService
             Me.InvokeAsync("getProjectUnits", New Object(-1) {}, Me.getProjectUnitsOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetProjectUnitsOperationCompleted(ByVal arg As Object)
+        Private Sub OngetProjectUnitsOperationCompleted(ByVal arg As Object)
             If (Not (Me.getProjectUnitsCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getProjectUnitsCompleted(Me, New getProjectUnitsCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -259,7 +322,7 @@ Namespace QuantityService
             Me.InvokeAsync("getProjectCalculationList", New Object() {ElementFilter}, Me.getProjectCalculationListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetProjectCalculationListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetProjectCalculationListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getProjectCalculationListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getProjectCalculationListCompleted(Me, New getProjectCalculationListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -284,7 +347,7 @@ Namespace QuantityService
             Me.InvokeAsync("getCostGroupList", New Object(-1) {}, Me.getCostGroupListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetCostGroupListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetCostGroupListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getCostGroupListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getCostGroupListCompleted(Me, New getCostGroupListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -311,7 +374,7 @@ Namespace QuantityService
             Me.InvokeAsync("getLocationList", New Object() {ElementFilter}, Me.getLocationListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetLocationListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetLocationListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getLocationListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getLocationListCompleted(Me, New getLocationListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -336,7 +399,7 @@ Namespace QuantityService
             Me.InvokeAsync("getLocationList2", New Object(-1) {}, Me.getLocationList2OperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetLocationList2OperationCompleted(ByVal arg As Object)
+        Private Sub OngetLocationList2OperationCompleted(ByVal arg As Object)
             If (Not (Me.getLocationList2CompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getLocationList2Completed(Me, New getLocationList2CompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -361,7 +424,7 @@ Namespace QuantityService
             Me.InvokeAsync("getSpaceList", New Object() {ElementFilter}, Me.getSpaceListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetSpaceListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetSpaceListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getSpaceListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getSpaceListCompleted(Me, New getSpaceListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -388,7 +451,7 @@ Namespace QuantityService
             Me.InvokeAsync("getGroupList", New Object() {GroupCategory, ElementFilter}, Me.getGroupListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetGroupListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetGroupListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getGroupListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getGroupListCompleted(Me, New getGroupListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -414,7 +477,7 @@ Namespace QuantityService
             Me.InvokeAsync("getAssemblyQuantityTemplateList", New Object() {AssemblyTemplateType, ElementFilter}, Me.getAssemblyQuantityTemplateListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetAssemblyQuantityTemplateListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetAssemblyQuantityTemplateListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getAssemblyQuantityTemplateListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getAssemblyQuantityTemplateListCompleted(Me, New getAssemblyQuantityTemplateListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
@@ -441,27 +504,11 @@ Namespace QuantityService
             Me.InvokeAsync("getChildAssemblyQuantityTemplateList", New Object() {ParentAssemblyTemplateType, ParentAssemblyTemplateID, ElementFilter}, Me.getChildAssemblyQuantityTemplateListOperationCompleted, userState)
         End Sub
         
-        Private Overloads Sub OngetChildAssemblyQuantityTemplateListOperationCompleted(ByVal arg As Object)
+        Private Sub OngetChildAssemblyQuantityTemplateListOperationCompleted(ByVal arg As Object)
             If (Not (Me.getChildAssemblyQuantityTemplateListCompletedEvent) Is Nothing) Then
                 Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
                 RaiseEvent getChildAssemblyQuantityTemplateListCompleted(Me, New getChildAssemblyQuantityTemplateListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
             End If
-        End Sub
-        
-        <System.Web.Services.Protocols.SoapHeaderAttribute("RequestContextValue"),  _
-         System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.altalin.com/Schemas/tcmXML_1.0/getChildAssemblyQuantityList", RequestNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", ResponseNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function getChildAssemblyQuantityList(ByVal ParentAssemblyTemplateType As ParentAssemblyTypeEnum, ByVal ParentAssemblyTemplateID As String, ByVal TemplateElementFilter As Integer, ByVal InstanceElementFilter As Integer) As <System.Xml.Serialization.XmlElementAttribute(IsNullable:=true)> ChildAssemblyQuantityListResponse
-            ' TemplateElementFilter and InstanceElementFilter are both Integer. Swapping them in
-            ' this array still compiles and serializes without error, but each value is then sent
-            ' under the other's element.
-            Dim results() As Object = Me.Invoke("getChildAssemblyQuantityList", New Object() {ParentAssemblyTemplateType, ParentAssemblyTemplateID, TemplateElementFilter, InstanceElementFilter})
-            Return CType(results(0),ChildAssemblyQuantityListResponse)
-        End Function
-        
-        Public Overloads Sub getChildAssemblyQuantityListAsync(ByVal ParentAssemblyTemplateType As ParentAssemblyTypeEnum, ByVal ParentAssemblyTemplateID As String, ByVal TemplateElementFilter As Integer, ByVal InstanceElementFilter As Integer)
-            ' This overload passes Nothing as user state, so the completion cannot be matched to a
-            ' particular call.
-            Me.getChildAssemblyQuantityListAsync(ParentAssemblyTemplateType, ParentAssemblyTemplateID, TemplateElementFilter, InstanceElementFilter, Nothing)
         End Sub
         
     End Class

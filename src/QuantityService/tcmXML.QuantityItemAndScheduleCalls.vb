@@ -12,6 +12,22 @@ Namespace QuantityService
     Partial Public Class tcmXML
         Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
         
+        <System.Web.Services.Protocols.SoapHeaderAttribute("RequestContextValue"),  _
+         System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.altalin.com/Schemas/tcmXML_1.0/getChildAssemblyQuantityList", RequestNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", ResponseNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function getChildAssemblyQuantityList(ByVal ParentAssemblyTemplateType As ParentAssemblyTypeEnum, ByVal ParentAssemblyTemplateID As String, ByVal TemplateElementFilter As Integer, ByVal InstanceElementFilter As Integer) As <System.Xml.Serialization.XmlElementAttribute(IsNullable:=true)> ChildAssemblyQuantityListResponse
+            ' TemplateElementFilter and InstanceElementFilter are both Integer. Swapping them in
+            ' this array still compiles and serializes without error, but each value is then sent
+            ' under the other's element.
+            Dim results() As Object = Me.Invoke("getChildAssemblyQuantityList", New Object() {ParentAssemblyTemplateType, ParentAssemblyTemplateID, TemplateElementFilter, InstanceElementFilter})
+            Return CType(results(0),ChildAssemblyQuantityListResponse)
+        End Function
+        
+        Public Overloads Sub getChildAssemblyQuantityListAsync(ByVal ParentAssemblyTemplateType As ParentAssemblyTypeEnum, ByVal ParentAssemblyTemplateID As String, ByVal TemplateElementFilter As Integer, ByVal InstanceElementFilter As Integer)
+            ' This overload passes Nothing as user state, so the completion cannot be matched to a
+            ' particular call.
+            Me.getChildAssemblyQuantityListAsync(ParentAssemblyTemplateType, ParentAssemblyTemplateID, TemplateElementFilter, InstanceElementFilter, Nothing)
+        End Sub
+        
         ''' <summary>
         ''' userState comes back unchanged as UserState in the completion event and is the key
         ''' CancelAsync uses, so give each pending call its own object if calls may overlap.
@@ -445,6 +461,36 @@ Namespace QuantityService
             ' Forwards with Nothing as userState, so concurrent calls of this operation cannot be
             ' told apart in the completion event.
             Me.getTaskTemplateLibraryListAsync(TaskType, Nothing)
+        End Sub
+        
+        '''<remarks/>
+        Public Overloads Sub getTaskTemplateLibraryListAsync(ByVal TaskType As TaskTypeEnum, ByVal userState As Object)
+            ' The callback delegate is built on the first background call only and kept in the
+            ' field. Every later call of this operation reuses that same instance.
+            If (Me.getTaskTemplateLibraryListOperationCompleted Is Nothing) Then
+                Me.getTaskTemplateLibraryListOperationCompleted = AddressOf Me.OngetTaskTemplateLibraryListOperationCompleted
+            End If
+            ' The method name string must match a method of this class that carries
+            ' SoapDocumentMethodAttribute. That method's attributes, not this overload's, decide
+            ' how the request and response are serialized. Renaming either side breaks the call
+            ' only at run time.
+            Me.InvokeAsync("getTaskTemplateLibraryList", New Object() {TaskType}, Me.getTaskTemplateLibraryListOperationCompleted, userState)
+        End Sub
+        
+        ''' <summary>
+        ''' Runs once for each finished background call. If no handler is attached to the completion
+        ''' event, the results and any error are dropped without notice.
+        ''' </summary>
+        Private Sub OngetTaskTemplateLibraryListOperationCompleted(ByVal arg As Object)
+            ' RaiseEvent would already do nothing with no handlers attached. This check also skips
+            ' the cast and the construction of the event arguments.
+            If (Not (Me.getTaskTemplateLibraryListCompletedEvent) Is Nothing) Then
+                Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
+                ' Failed and cancelled calls also arrive here. The error travels inside the event
+                ' arguments instead of being thrown, so handlers must check Error and Cancelled
+                ' before they use the result.
+                RaiseEvent getTaskTemplateLibraryListCompleted(Me, New getTaskTemplateLibraryListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+            End If
         End Sub
         
     End Class

@@ -13,36 +13,6 @@ Namespace QuantityService
         Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
         
         '''<remarks/>
-        Public Overloads Sub getTaskTemplateLibraryListAsync(ByVal TaskType As TaskTypeEnum, ByVal userState As Object)
-            ' The callback delegate is built on the first background call only and kept in the
-            ' field. Every later call of this operation reuses that same instance.
-            If (Me.getTaskTemplateLibraryListOperationCompleted Is Nothing) Then
-                Me.getTaskTemplateLibraryListOperationCompleted = AddressOf Me.OngetTaskTemplateLibraryListOperationCompleted
-            End If
-            ' The method name string must match a method of this class that carries
-            ' SoapDocumentMethodAttribute. That method's attributes, not this overload's, decide
-            ' how the request and response are serialized. Renaming either side breaks the call
-            ' only at run time.
-            Me.InvokeAsync("getTaskTemplateLibraryList", New Object() {TaskType}, Me.getTaskTemplateLibraryListOperationCompleted, userState)
-        End Sub
-        
-        ''' <summary>
-        ''' Runs once for each finished background call. If no handler is attached to the completion
-        ''' event, the results and any error are dropped without notice.
-        ''' </summary>
-        Private Sub OngetTaskTemplateLibraryListOperationCompleted(ByVal arg As Object)
-            ' RaiseEvent would already do nothing with no handlers attached. This check also skips
-            ' the cast and the construction of the event arguments.
-            If (Not (Me.getTaskTemplateLibraryListCompletedEvent) Is Nothing) Then
-                Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
-                ' Failed and cancelled calls also arrive here. The error travels inside the event
-                ' arguments instead of being thrown, so handlers must check Error and Cancelled
-                ' before they use the result.
-                RaiseEvent getTaskTemplateLibraryListCompleted(Me, New getTaskTemplateLibraryListCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
-            End If
-        End Sub
-        
-        '''<remarks/>
         <System.Web.Services.Protocols.SoapHeaderAttribute("RequestContextValue"),  _
          System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.altalin.com/Schemas/tcmXML_1.0/getScheduleTaskListByLocation", RequestNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", ResponseNamespace:="http://www.altalin.com/Schemas/tcmXML_1.0", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function getScheduleTaskListByLocation() As <System.Xml.Serialization.XmlElementAttribute("getTaskListByLocationResult", IsNullable:=true)> TaskListByLocationResponse
