@@ -22,10 +22,10 @@ Module Program
         Console.WriteLine("project " & loProject.ID & " " & loProject.Identification.Number)
 
         Dim loLocations As New tcmLocationList()
-        For Each lsPair As String() In {New String() {"A1", "Ground floor"}, New String() {"A2", "First floor"}}
+        For Each laPair As String() In {New String() {"A1", "Ground floor"}, New String() {"A2", "First floor"}}
             Dim loLocation As New tcmLocation()
-            loLocation.Code = lsPair(0)
-            loLocation.Description = lsPair(1)
+            loLocation.Code = laPair(0)
+            loLocation.Description = laPair(1)
             loLocations.Add(loLocation)
         Next
         Console.WriteLine("addLocationList: " & loSession.addLocationList(loProject.ID, loLocations).ResultType.ToString())

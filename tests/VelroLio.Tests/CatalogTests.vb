@@ -33,8 +33,7 @@ Public Class CatalogTests
     Public Sub CatalogsEmptyOrUnknownProject()
         Using loServer As New StandIn()
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim lsCalculationID As String = Nothing
-            Dim lsProjectID As String = StandIn.AddProject(loSession, "P-1", lsCalculationID).ID
+            Dim lsProjectID As String = StandIn.AddProject(loSession, "P-1", Nothing).ID
             Assert.Equal(tcmResult.tcmResultType.tcmResultEmpty, loSession.getProjectUnits(lsProjectID).ResultType)
             Assert.Equal(tcmResult.tcmResultType.tcmResultEmpty, loSession.QuantityService.getCostGroupList(lsProjectID).ResultType)
             Assert.Equal(tcmResult.tcmResultType.tcmResultEmpty, loSession.QuantityService.getGroupList(lsProjectID, True).ResultType)

@@ -36,26 +36,26 @@ Public Class ItemTests
     Public Sub ItemsComeFromDataFile()
         Using loServer As New StandIn(, "items.xml")
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim c As String = Nothing
-            Dim lsWall As String = AddWall(loSession, c)
-            Dim q As tcmQuantityService1 = loSession.QuantityService
+            Dim lsCalc As String = Nothing
+            Dim lsWall As String = AddWall(loSession, lsCalc)
+            Dim loQS As tcmQuantityService1 = loSession.QuantityService
 
-            Dim loTemplates As tcmItemTemplateList = CType(q.getItemQuantityTemplateList(c).Payload, tcmItemTemplateList)
+            Dim loTemplates As tcmItemTemplateList = CType(loQS.getItemQuantityTemplateList(lsCalc).Payload, tcmItemTemplateList)
             Assert.Equal(3, loTemplates.Count())
             Assert.Equal("Brick", loTemplates(1).Name)
             Assert.Equal("st", loTemplates(1).QuantityTemplate.UnitCode)
-            Assert.Equal({"I-1", "I-2"}, IDs(q.getChildItemQuantityTemplateList(c, "BUILDINGELEMENT", lsWall)))
-            Assert.Equal({"I-1", "I-2"}, IDs(q.getChildItemQuantityTemplateList2(c, "BUILDINGELEMENT", lsWall)))
+            Assert.Equal({"I-1", "I-2"}, IDs(loQS.getChildItemQuantityTemplateList(lsCalc, "BUILDINGELEMENT", lsWall)))
+            Assert.Equal({"I-1", "I-2"}, IDs(loQS.getChildItemQuantityTemplateList2(lsCalc, "BUILDINGELEMENT", lsWall)))
 
-            Dim loChildItems As tcmItemCompositeList = Items(q.getChildItemQuantityList(c, lsWall, "BUILDINGELEMENT", True))
+            Dim loChildItems As tcmItemCompositeList = Items(loQS.getChildItemQuantityList(lsCalc, lsWall, "BUILDINGELEMENT", True))
             Assert.Equal(2, loChildItems.Count())
             Assert.Equal("Brick", loChildItems(1).ItemTemplate.Name)
             Assert.Equal("I-1", loChildItems(1).ItemInstance.TemplateID)
             Assert.Equal(150.0, loChildItems(1).ItemInstance.Quantity.Value)
-            Assert.Equal("", Items(q.getChildItemQuantityList(c, lsWall, "BUILDINGELEMENT", False))(1).ItemTemplate.Name)
-            Assert.Equal("", Items(q.getChildItemQuantityList2(c, lsWall, "BUILDINGELEMENT"))(1).ItemTemplate.Name)
+            Assert.Equal("", Items(loQS.getChildItemQuantityList(lsCalc, lsWall, "BUILDINGELEMENT", False))(1).ItemTemplate.Name)
+            Assert.Equal("", Items(loQS.getChildItemQuantityList2(lsCalc, lsWall, "BUILDINGELEMENT"))(1).ItemTemplate.Name)
 
-            Dim loAtL1 As tcmItemCompositeList = Items(q.getItemList(c, "l1"))
+            Dim loAtL1 As tcmItemCompositeList = Items(loQS.getItemList(lsCalc, "l1"))
             Assert.Equal(2, loAtL1.Count())
             Assert.Equal("Brick", loAtL1(1).ItemTemplate.Name)
             Assert.Equal(100.0, loAtL1(1).ItemInstance.Quantity.Value)
@@ -67,22 +67,22 @@ Public Class ItemTests
     Public Sub UnknownLocationOrTemplateIsAnErrorAndNoChildItemsIsEmpty()
         Using loServer As New StandIn(, "items.xml")
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim c As String = Nothing
-            Dim lsWall As String = AddWall(loSession, c)
-            Dim q As tcmQuantityService1 = loSession.QuantityService
+            Dim lsCalc As String = Nothing
+            Dim lsWall As String = AddWall(loSession, lsCalc)
+            Dim loQS As tcmQuantityService1 = loSession.QuantityService
 
-            Dim loResult As tcmResult = q.getItemList(c, "L9")
+            Dim loResult As tcmResult = loQS.getItemList(lsCalc, "L9")
             Assert.Equal(Err, loResult.ResultType)
             Assert.Contains("L9", loResult.ErrorMessage.Description)
-            Assert.Equal(Empty, q.getItemList(c, "f-3").ResultType)
-            Assert.Equal(Err, q.getChildItemQuantityList(c, "999999", "BUILDINGELEMENT", True).ResultType)
-            Assert.Equal(Err, q.getChildItemQuantityTemplateList(c, "COMPONENT", lsWall).ResultType)
+            Assert.Equal(Empty, loQS.getItemList(lsCalc, "f-3").ResultType)
+            Assert.Equal(Err, loQS.getChildItemQuantityList(lsCalc, "999999", "BUILDINGELEMENT", True).ResultType)
+            Assert.Equal(Err, loQS.getChildItemQuantityTemplateList(lsCalc, "COMPONENT", lsWall).ResultType)
 
             Dim loList As New tcmAssemblyTemplateList()
             loList.Add(New tcmAssemblyTemplate())
-            Dim lsBare As String = CType(q.addAssemblyTemplateList(c, "BUILDINGELEMENT", loList).Payload, tcmAssemblyTemplateList)(1).ID
-            Assert.Equal(Empty, q.getChildItemQuantityTemplateList(c, "BUILDINGELEMENT", lsBare).ResultType)
-            Assert.Equal(Empty, q.getChildItemQuantityList(c, lsBare, "BUILDINGELEMENT", True).ResultType)
+            Dim lsBare As String = CType(loQS.addAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", loList).Payload, tcmAssemblyTemplateList)(1).ID
+            Assert.Equal(Empty, loQS.getChildItemQuantityTemplateList(lsCalc, "BUILDINGELEMENT", lsBare).ResultType)
+            Assert.Equal(Empty, loQS.getChildItemQuantityList(lsCalc, lsBare, "BUILDINGELEMENT", True).ResultType)
         End Using
     End Sub
 

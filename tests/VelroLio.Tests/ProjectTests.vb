@@ -14,8 +14,7 @@ Public Class ProjectTests
     Public Sub ActivateDeleteAndCountProjects()
         Using loServer As New StandIn(, "projects.xml")
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim lsCalculationID As String = Nothing
-            Dim loProject As tcmProject2 = StandIn.AddProject(loSession, "N-1", lsCalculationID)
+            Dim loProject As tcmProject2 = StandIn.AddProject(loSession, "N-1", Nothing)
             Dim loCount As tcmActiveProjects = CType(loSession.getNrOfActiveProjects().Payload, tcmActiveProjects)
             Assert.Equal(10, loCount.Total)
             Assert.Equal(2, loCount.Used)

@@ -36,34 +36,34 @@ Public Class TemplateTests
     Public Sub WriteTemplates()
         Using loServer As New StandIn(, "quantities.xml")
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim c As String = Nothing
-            StandIn.AddProject(loSession, "T-1", c)
-            Dim q As tcmQuantityService1 = loSession.QuantityService
+            Dim lsCalc As String = Nothing
+            StandIn.AddProject(loSession, "T-1", lsCalc)
+            Dim loQS As tcmQuantityService1 = loSession.QuantityService
 
-            Dim loAdded As tcmAssemblyTemplateList = Payload(q.addAssemblyTemplateList(c, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall"), Tmpl("b", "Floor"))))
+            Dim loAdded As tcmAssemblyTemplateList = Payload(loQS.addAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall"), Tmpl("b", "Floor"))))
             Assert.Equal("b", loAdded(2).TemporaryID)
             Assert.NotEqual(loAdded(1).ID, loAdded(2).ID)
             Assert.Equal("BUILDINGELEMENT", loAdded(1).AssemblyType)
-            Assert.Equal("c", Payload(q.addAssemblyTemplateList2(c, "COMPONENT", ListOf(Tmpl("c", "Brick"))))(1).TemporaryID)
+            Assert.Equal("c", Payload(loQS.addAssemblyTemplateList2(lsCalc, "COMPONENT", ListOf(Tmpl("c", "Brick"))))(1).TemporaryID)
 
             Dim lsWall As String = loAdded(1).ID
-            Dim loSet As tcmAssemblyTemplateList = Payload(q.setAssemblyTemplateList(c, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall 2", lsWall), Tmpl("d", "Roof"))))
+            Dim loSet As tcmAssemblyTemplateList = Payload(loQS.setAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall 2", lsWall), Tmpl("d", "Roof"))))
             Assert.Equal(lsWall, loSet(1).ID)
-            Assert.Equal({"Wall 2", "Floor", "Roof"}, Descriptions(Payload(q.getAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", True))))
+            Assert.Equal({"Wall 2", "Floor", "Roof"}, Descriptions(Payload(loQS.getAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", True))))
 
-            Dim loChild As tcmAssemblyTemplateList = Payload(q.addChildAssemblyTemplateList(c, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("e", "Stud"))))
-            Dim loChildSet As tcmAssemblyTemplateList = Payload(q.setChildAssemblyTemplateList(c, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("e", "Stud 2", loChild(1).ID), Tmpl("f", "Plate"))))
+            Dim loChild As tcmAssemblyTemplateList = Payload(loQS.addChildAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("e", "Stud"))))
+            Dim loChildSet As tcmAssemblyTemplateList = Payload(loQS.setChildAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("e", "Stud 2", loChild(1).ID), Tmpl("f", "Plate"))))
             Assert.Equal(loChild(1).ID, loChildSet(1).ID)
-            Assert.Equal({"Stud 2", "Plate"}, Descriptions(Payload(q.getChildAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", lsWall, True))))
+            Assert.Equal({"Stud 2", "Plate"}, Descriptions(Payload(loQS.getChildAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", lsWall, True))))
 
-            Assert.Equal(OK, q.deleteAssemblyTemplates(c, "BUILDINGELEMENT").ResultType)
-            Assert.Equal(Empty, q.getAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", True).ResultType)
-            Assert.Equal({"Brick"}, Descriptions(Payload(q.getAssemblyQuantityTemplateList(c, "COMPONENT", True))))
+            Assert.Equal(OK, loQS.deleteAssemblyTemplates(lsCalc, "BUILDINGELEMENT").ResultType)
+            Assert.Equal(Empty, loQS.getAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", True).ResultType)
+            Assert.Equal({"Brick"}, Descriptions(Payload(loQS.getAssemblyQuantityTemplateList(lsCalc, "COMPONENT", True))))
 
             ' A stored template's groups and its cost items' groups go back with it.
-            Dim loSlab As tcmAssemblyTemplate = Payload(q.getAssemblyQuantityTemplateList("61", "COMPONENT", True))(3)
-            Assert.Equal(OK, q.setAssemblyTemplateList("61", "COMPONENT", ListOf(loSlab)).ResultType)
-            loSlab = Payload(q.getAssemblyQuantityTemplateList("61", "COMPONENT", True))(3)
+            Dim loSlab As tcmAssemblyTemplate = Payload(loQS.getAssemblyQuantityTemplateList("61", "COMPONENT", True))(3)
+            Assert.Equal(OK, loQS.setAssemblyTemplateList("61", "COMPONENT", ListOf(loSlab)).ResultType)
+            loSlab = Payload(loQS.getAssemblyQuantityTemplateList("61", "COMPONENT", True))(3)
             Assert.Equal("G1", loSlab.GroupList(1).Code)
             Assert.Equal("G2", loSlab.ComplexCostTemplate.ComplexCostItemTemplateList.Item(1).GroupList(1).Code)
         End Using
@@ -73,24 +73,24 @@ Public Class TemplateTests
     Public Sub ReadTemplatesWithAndWithoutDescription()
         Using loServer As New StandIn(, "items.xml")
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim c As String = Nothing
-            StandIn.AddProject(loSession, "T-2", c)
-            Dim q As tcmQuantityService1 = loSession.QuantityService
-            Dim lsWall As String = Payload(q.addAssemblyTemplateList(c, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall", , "21.1"))))(1).ID
-            q.addChildAssemblyTemplateList(c, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("b", "Stud")))
+            Dim lsCalc As String = Nothing
+            StandIn.AddProject(loSession, "T-2", lsCalc)
+            Dim loQS As tcmQuantityService1 = loSession.QuantityService
+            Dim lsWall As String = Payload(loQS.addAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall", , "21.1"))))(1).ID
+            loQS.addChildAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("b", "Stud")))
 
-            For Each loRead As Func(Of Boolean, tcmResult) In {Function(d) q.getAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", d),
-                                                               Function(d) q.getAssemblyQuantityTemplateList2(c, "BUILDINGELEMENT", d),
-                                                               Function(d) q.getAssemblyQuantityTemplateList3(c, "BUILDINGELEMENT", d),
-                                                               Function(d) loSession.iLinkService.getAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", d)}
+            For Each loRead As Func(Of Boolean, tcmResult) In {Function(d) loQS.getAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", d),
+                                                               Function(d) loQS.getAssemblyQuantityTemplateList2(lsCalc, "BUILDINGELEMENT", d),
+                                                               Function(d) loQS.getAssemblyQuantityTemplateList3(lsCalc, "BUILDINGELEMENT", d),
+                                                               Function(d) loSession.iLinkService.getAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", d)}
                 Dim loWall As tcmAssemblyTemplate = Payload(loRead(True))(1)
                 Assert.Equal("Wall", loWall.Description)
                 Assert.True(loWall.HasChildAssemblies)
                 Assert.True(loWall.HasChildItems)
                 Assert.Equal("", Payload(loRead(False))(1).Description)
             Next
-            For Each loRead As Func(Of Boolean, tcmResult) In {Function(d) q.getChildAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", lsWall, d),
-                                                               Function(d) q.getChildAssemblyQuantityTemplateList2(c, "BUILDINGELEMENT", lsWall, d)}
+            For Each loRead As Func(Of Boolean, tcmResult) In {Function(d) loQS.getChildAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", lsWall, d),
+                                                               Function(d) loQS.getChildAssemblyQuantityTemplateList2(lsCalc, "BUILDINGELEMENT", lsWall, d)}
                 Dim loStud As tcmAssemblyTemplate = Payload(loRead(True))(1)
                 Assert.Equal("Stud", loStud.Description)
                 Assert.False(loStud.HasChildAssemblies)
@@ -104,16 +104,16 @@ Public Class TemplateTests
     Public Sub UnknownCalculationOrParentIsAnError()
         Using loServer As New StandIn()
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim c As String = Nothing
-            StandIn.AddProject(loSession, "T-3", c)
-            Dim q As tcmQuantityService1 = loSession.QuantityService
-            Dim lsComponent As String = Payload(q.addAssemblyTemplateList(c, "COMPONENT", ListOf(Tmpl("a", "Brick"))))(1).ID
+            Dim lsCalc As String = Nothing
+            StandIn.AddProject(loSession, "T-3", lsCalc)
+            Dim loQS As tcmQuantityService1 = loSession.QuantityService
+            Dim lsComponent As String = Payload(loQS.addAssemblyTemplateList(lsCalc, "COMPONENT", ListOf(Tmpl("a", "Brick"))))(1).ID
 
-            Assert.Equal(Err, q.addAssemblyTemplateList("999999", "COMPONENT", ListOf(Tmpl("a", "Brick"))).ResultType)
-            Dim loResult As tcmResult = q.addChildAssemblyTemplateList(c, "BUILDINGELEMENT", lsComponent, ListOf(Tmpl("b", "Stud")))
+            Assert.Equal(Err, loQS.addAssemblyTemplateList("999999", "COMPONENT", ListOf(Tmpl("a", "Brick"))).ResultType)
+            Dim loResult As tcmResult = loQS.addChildAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", lsComponent, ListOf(Tmpl("b", "Stud")))
             Assert.Equal(Err, loResult.ResultType)
             Assert.Contains(lsComponent, loResult.ErrorMessage.Description)
-            Assert.Equal(Err, q.getChildAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", "999999", True).ResultType)
+            Assert.Equal(Err, loQS.getChildAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", "999999", True).ResultType)
         End Using
     End Sub
 
@@ -121,28 +121,28 @@ Public Class TemplateTests
     Public Sub GatedCallsOnOlderServerSendNothing()
         Using loServer As New StandIn("1.0.18", "items.xml")
             Dim loSession As tcmSession1 = loServer.Login()
-            Dim c As String = Nothing
-            StandIn.AddProject(loSession, "T-4", c)
-            Dim q As tcmQuantityService1 = loSession.QuantityService
-            Dim lsWall As String = Payload(q.addAssemblyTemplateList(c, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall", , "21.1"))))(1).ID
+            Dim lsCalc As String = Nothing
+            StandIn.AddProject(loSession, "T-4", lsCalc)
+            Dim loQS As tcmQuantityService1 = loSession.QuantityService
+            Dim lsWall As String = Payload(loQS.addAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall", , "21.1"))))(1).ID
             ' A call that reached the server would meet the expired session and log in again.
             loServer.Server.ExpireSessions()
 
-            For Each loResult As tcmResult In {q.addAssemblyTemplateList2(c, "COMPONENT", ListOf(Tmpl("b", "Brick"))),
-                                               q.setAssemblyTemplateList(c, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall 2", lsWall))),
-                                               q.deleteAssemblyTemplates(c, "BUILDINGELEMENT"),
-                                               q.setChildAssemblyTemplateList(c, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("c", "Stud"))),
-                                               q.getAssemblyQuantityTemplateList2(c, "BUILDINGELEMENT", True),
-                                               q.getAssemblyQuantityTemplateList3(c, "BUILDINGELEMENT", True),
-                                               q.getChildAssemblyQuantityTemplateList2(c, "BUILDINGELEMENT", lsWall, True),
-                                               q.getChildItemQuantityTemplateList2(c, "BUILDINGELEMENT", lsWall),
-                                               q.getChildItemQuantityList2(c, lsWall, "BUILDINGELEMENT")}
+            For Each loResult As tcmResult In {loQS.addAssemblyTemplateList2(lsCalc, "COMPONENT", ListOf(Tmpl("b", "Brick"))),
+                                               loQS.setAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", ListOf(Tmpl("a", "Wall 2", lsWall))),
+                                               loQS.deleteAssemblyTemplates(lsCalc, "BUILDINGELEMENT"),
+                                               loQS.setChildAssemblyTemplateList(lsCalc, "BUILDINGELEMENT", lsWall, ListOf(Tmpl("c", "Stud"))),
+                                               loQS.getAssemblyQuantityTemplateList2(lsCalc, "BUILDINGELEMENT", True),
+                                               loQS.getAssemblyQuantityTemplateList3(lsCalc, "BUILDINGELEMENT", True),
+                                               loQS.getChildAssemblyQuantityTemplateList2(lsCalc, "BUILDINGELEMENT", lsWall, True),
+                                               loQS.getChildItemQuantityTemplateList2(lsCalc, "BUILDINGELEMENT", lsWall),
+                                               loQS.getChildItemQuantityList2(lsCalc, lsWall, "BUILDINGELEMENT")}
                 Assert.Equal(Err, loResult.ResultType)
                 Assert.Equal("0001", loResult.ErrorMessage.Number)
             Next
             Assert.Equal(0, loServer.Server.OpenSessions)
-            Assert.Equal({"Wall"}, Descriptions(Payload(q.getAssemblyQuantityTemplateList(c, "BUILDINGELEMENT", True))))
-            Assert.Equal(Empty, q.getAssemblyQuantityTemplateList(c, "COMPONENT", True).ResultType)
+            Assert.Equal({"Wall"}, Descriptions(Payload(loQS.getAssemblyQuantityTemplateList(lsCalc, "BUILDINGELEMENT", True))))
+            Assert.Equal(Empty, loQS.getAssemblyQuantityTemplateList(lsCalc, "COMPONENT", True).ResultType)
         End Using
     End Sub
 
