@@ -87,7 +87,7 @@ Partial Public Class Server
     End Function
 
     ''' <summary>
-    ''' A template's instance: the sum over its locations, per location when the filter has bit 2 (with
+    ''' A template's instance: the sum of all its rows, per location when the filter has bit 2 (with
     ''' the location's description for bit 4), and the child instances when asked.
     ''' </summary>
     Private Function QtyInstanceWire(ByVal voCalculation As XElement, ByVal voTemplate As XElement, ByVal vFilter As Integer, ByVal vChildren As Boolean) As XElement

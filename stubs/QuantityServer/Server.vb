@@ -1,7 +1,8 @@
 ' Stand-in for the quantity web service (not the real server). It answers the SOAP 1.1
 ' operations that the VelroLio library calls, on 127.0.0.1, keeping everything in memory. Every
 ' answer is computed from what clients sent earlier and from the data file it was started with.
-' The operations live in the Ops*.vb files as Op_<operation> functions of this class.
+' The operations are Op_<operation> functions of this class: the session ones here, the rest in
+' the Ops*.vb files.
 Imports System.Net
 Imports System.Reflection
 
@@ -63,7 +64,7 @@ Partial Public Class Server
     Private ReadOnly moLock As New Object()
     Private ReadOnly miPort As Integer
     Private ReadOnly msVersion As String
-    ''' <summary>The data file's root; the server's whole state is kept under it.</summary>
+    ''' <summary>The data file's root; all stored data is kept under it.</summary>
     Friend ReadOnly Data As XElement
     ''' <summary>Session ID to user name, and the sessions marked expired.</summary>
     Private ReadOnly moSessions As New Dictionary(Of String, String)
@@ -261,7 +262,7 @@ Partial Public Class Server
         Return CStr(mlNextID)
     End Function
 
-    ''' <summary>The child of Data with this name, created when absent.</summary>
+    ''' <summary>The child of voParent with this name, created when absent.</summary>
     Friend Function Store(ByVal voParent As XElement, ByVal vName As String) As XElement
         Dim loEl As XElement = voParent.Element(Ns + vName)
         If loEl Is Nothing Then
