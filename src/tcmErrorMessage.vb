@@ -69,7 +69,6 @@ Public Class tcmErrorMessage
     End Sub
 
     Public Sub Raise()
-
         ' Err.Raise takes an Integer number, so the stored string is converted here. A Number that
         ' is not numeric fails with a cast error instead of raising this error.
         Err.Raise(Me.msErrorNumber, Me.msErrorSource, Me.msErrorDescription)
